@@ -19,7 +19,7 @@ Partial Public Class frmMain
 		Dim TopLabelSpacing As Integer
 		Dim LeftTickLineLoc As Integer, TopTickLineLoc As Integer
 		Dim SpaceBetweenTickLines As Integer
-		Dim LabelSpace As Double
+		Dim LabelSpace As Integer
 		Dim MaxCharWidth As Integer
 		Dim p As Pen
 		Dim LegendX As Integer

@@ -508,7 +508,7 @@ Partial Public Class frmMain
         ' in step with the combo items.
         If cboLegendItemText.SelectedIndex >= 0 Then
             cboLegendItemText.Tag = cboLegendItemText.SelectedIndex
-            txtLegendItemText.Text = legend.ItemText.Item(cboLegendItemText.SelectedIndex)
+            txtLegendItemText.Text = legend.ItemText(cboLegendItemText.SelectedIndex)
             txtLegendItemText.Focus()
             ' All the text is selected so that typing replaces it.
             txtLegendItemText.SelectAll()

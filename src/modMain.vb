@@ -16,6 +16,13 @@ Module modMain
     Public Const MOD_WIN = &H8
     Public Const WM_HOTKEY = &H312
     Public HotkeyID1 As Short, HotkeyID2 As Short
+    Public Const VALUE_MISSING As Double = Double.MinValue
+    Public Const DEPENDENT_INDEX = 0
+    Public Const INDEPENDENT_INDEX = 1
+    Public Const MODERATOR_INDEX = 2
+    Public Const VARIABLEMEASURE_NOMINAL As Byte = 0
+    Public Const VARIABLEMEASURE_ORDINAL As Byte = 1
+    Public Const VARIABLEMEASURE_SCALE As Byte = 2
 
     Public m As New frmMain
     Dim splash As New frmSplash

@@ -88,11 +88,12 @@ Module modStats
         If Sig < 0.000000001 Then Sig = 0.000000001
         SE = GetStandardErrorOfTheEstimate(MSE)
         CorMatBeforeComputations = GetCorrelationMatrix(ValidCaseCount)
-        ' Because of the one-step offset in SB, SB(0, 0) is var(B1), SB(2, 2) is var(B3) and SB(0,
-        ' 2) is their covariance.
+        ' Because of the one-step offset in SB, SB(0, 0) is var(B1). B3, the interaction term, is
+        ' the last column of X (after any covariates), so its variance and its covariance with B1
+        ' sit in SB's last row and column.
         varB1 = SB(0, 0)
-        covB1B3 = SB(0, 2)
-        varB3 = SB(2, 2)
+        covB1B3 = SB(0, SB.GetUpperBound(0))
+        varB3 = SB(SB.GetUpperBound(0), SB.GetUpperBound(0))
         bX1 = RegressionValue(1)
         bLast = RegressionValue(RegressionValue.Length - 1)
 
@@ -674,14 +675,14 @@ Module modStats
         Dim CVB(,) As Double
 
         For i = 0 To Variable.NumberOfCases - 1
-            Y(i, 0) = Var(DependentIndex).RawData(i)
+            Y(i, 0) = Var(DependentIndex).CaseNumeric(i)
             X(i, 0) = 1.0
             v = 1
             ' Column 0 of X is the constant. For a nominal moderator, v is stepped back so the
             ' next variable overwrites the moderator's column, and from there on each Var position
             ' sits one column lower in X and B.
             For j = 1 To Var.Length - 1
-                X(i, v) = Var(j).RawData(i)
+                X(i, v) = Var(j).CaseNumeric(i)
                 v += 1
 
                 ' Skip X2's column for nominal predictors
@@ -875,8 +876,8 @@ Module modStats
         Dim cov As Double = 0
 
         For i As Integer = 0 To Variable.NumberOfCases - 1
-            cov += (Var(IndexVar1).RawData(i) - Var(IndexVar1).Mean) * _
-                    (Var(IndexVar2).RawData(i) - Var(IndexVar2).Mean)
+            cov += (Var(IndexVar1).CaseNumeric(i) - Var(IndexVar1).Mean) * _
+                    (Var(IndexVar2).CaseNumeric(i) - Var(IndexVar2).Mean)
         Next i
 
         Return cov / (Variable.NumberOfCases - 1)
@@ -968,8 +969,8 @@ Module modStats
         For i = 0 To Variable.NumberOfCases - 1
             For j = 0 To Var.Length - 1
                 If Var(j).Type = 0 Then
-                    If Var(j).RawData(i) < Mins(j) Then Mins(j) = Var(j).RawData(i)
-                    If Var(j).RawData(i) > Maxs(j) Then Maxs(j) = Var(j).RawData(i)
+                    If Var(j).CaseNumeric(i) < Mins(j) Then Mins(j) = Var(j).CaseNumeric(i)
+                    If Var(j).CaseNumeric(i) > Maxs(j) Then Maxs(j) = Var(j).CaseNumeric(i)
                 End If
             Next j
             ' Called once per case so the window keeps processing messages during long loops.
@@ -996,7 +997,7 @@ Module modStats
 
         For i = 0 To Variable.NumberOfCases - 1
             For j = 0 To Var.Length - 1
-                Totals(j) += Var(j).RawData(i)
+                Totals(j) += Var(j).CaseNumeric(i)
             Next j
             System.Windows.Forms.Application.DoEvents()
         Next i
@@ -1018,7 +1019,7 @@ Module modStats
         For j = 0 To Variable.NumberOfCases - 1
             For i = 0 To Var.Length - 1
                 If Var(i).Type = 0 Then
-                    ST(i) += (Var(i).RawData(j) - Var(i).Mean) ^ 2
+                    ST(i) += (Var(i).CaseNumeric(j) - Var(i).Mean) ^ 2
                 End If
             Next i
             System.Windows.Forms.Application.DoEvents()
@@ -1041,7 +1042,7 @@ Module modStats
                 If Var(j).Type = 0 Then
                     ' A constant variable has a standard deviation of 0, so every z score becomes
                     ' NaN or ±Infinity.
-                    Var(j).CaseZ(i) = (Var(j).RawData(i) - Var(j).Mean) / (Var(j).StandardDeviation)
+                    Var(j).CaseZ(i) = (Var(j).CaseNumeric(i) - Var(j).Mean) / (Var(j).StandardDeviation)
                 End If
             Next j
             System.Windows.Forms.Application.DoEvents()

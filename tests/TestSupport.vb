@@ -1,0 +1,93 @@
+' The program's forms are shared by every test (modMain.m above all), so the tests run one at a
+' time, all on one thread that owns those forms.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module TestSupport
+
+    Private ReadOnly queue As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private ui As System.Threading.Thread
+
+    ''' <summary>
+    ''' Runs the action on the tests' UI thread and rethrows what it throws.
+    ''' </summary>
+    Public Sub OnUi(ByVal action As Action)
+        SyncLock queue
+            If ui Is Nothing Then
+                ui = New System.Threading.Thread(Sub()
+                                                     For Each a As Action In queue.GetConsumingEnumerable()
+                                                         a()
+                                                     Next
+                                                 End Sub)
+                ui.SetApartmentState(System.Threading.ApartmentState.STA)
+                ui.IsBackground = True
+                ui.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Using done As New System.Threading.ManualResetEventSlim()
+            queue.Add(Sub()
+                          Try
+                              action()
+                          Catch ex As Exception
+                              failure = ex
+                          Finally
+                              done.Set()
+                          End Try
+                      End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action (on the UI thread) and returns "caption: message" for each modal window that
+    ''' opened meanwhile. Message boxes are closed; other windows go to answer, or are closed when
+    ''' there is none.
+    ''' </summary>
+    Public Function Dialogs(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Dim t As New Timer()
+        t.Interval = 100
+        AddHandler t.Tick, Sub()
+                               handled.RemoveWhere(Function(f) Not f.Visible)
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f) Then
+                                       handled.Add(f)
+                                       seen.Add(f.Text & ": " & MessageText(f))
+                                       If answer Is Nothing OrElse f.GetType().Name = "MessageBoxForm" Then f.Close() Else answer(f)
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ' Mono's message box draws its text itself and keeps it in a private field.
+    Private Function MessageText(ByVal f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If field Is Nothing Then Return String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text))
+        Return CStr(field.GetValue(f))
+    End Function
+
+    ''' <summary>
+    ''' Calls a private member of a form the way its own event wiring would.
+    ''' </summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Function
+
+    ''' <summary>
+    ''' Full path of a file in tests/data, copied beside the test assembly.
+    ''' </summary>
+    Public Function DataFile(ByVal name As String) As String
+        Return IO.Path.Combine(IO.Path.GetDirectoryName(GetType(TestSupport).Assembly.Location), "data", name)
+    End Function
+
+End Module
