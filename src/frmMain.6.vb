@@ -115,7 +115,7 @@ Partial Public Class frmMain
 				LoadLegendItems()
 				' LoadLegendItems has just set the selected index to 0, so this shows the first
 				' legend item's text.
-				txtLegendItemText.Text = legend.Item(cboLegendItemText.SelectedIndex)
+				txtLegendItemText.Text = legend.ItemText(cboLegendItemText.SelectedIndex)
 				btnApplyLegendItemText.Enabled = False
 				PanelEmpty.Visible = False
 				PanelLegendItemText.Visible = True
@@ -275,6 +275,142 @@ Partial Public Class frmMain
 		HidePanels()
 		' Show a new empty panel.
 		Tree.SelectedNode = Tree.SelectedNode.Parent
+	End Sub
+
+	Private Sub btnApplyColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyColor.Click
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "Interaction Graph\Background Color"
+				iGraph.BackColor = lblColorCurrent.BackColor
+			Case Is = "Chart Area\Background Color"
+				chartArea.BackColor = lblColorCurrent.BackColor
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyColor.Enabled = False
+	End Sub
+
+	Private Sub btnApplyBorder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyBorder.Click
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "Interaction Graph\Border"
+				iGraph.Border = chkBorder.Checked
+			Case Is = "Chart Area\Border"
+				chartArea.Border = chkBorder.Checked
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyBorder.Enabled = False
+	End Sub
+
+	Private Sub btnApplySize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplySize.Click
+		iGraph.Size = New SizeF(Convert.ToSingle(txtWidth.Text), Convert.ToSingle(txtHeight.Text))
+		DrawGraph()
+		' DrawGraph has resized the Graph box; ResizeForm centres it again in its panel.
+		ResizeForm()
+		modified = True
+		btnApplySize.Enabled = False
+	End Sub
+
+	Private Sub btnApplyAntialiasing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyAntialiasing.Click
+		lines.AntiAlias = chkAntialias.Checked
+		DrawGraph()
+		modified = True
+		btnApplyAntialiasing.Enabled = False
+	End Sub
+
+	Private Sub btnApplyILColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyILColor.Click
+		lines.LineColor(cboILColor.SelectedIndex) = lblILColorCurrent.BackColor
+		DrawGraph()
+		modified = True
+		btnApplyILColor.Enabled = False
+	End Sub
+
+	Private Sub btnApplyILStyle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyILStyle.Click
+		lines.LineStyle(cboILStyle.SelectedIndex) = lblILStyleCurrent.Tag
+		' The width list holds "1" to "10" at indexes 0 to 9.
+		lines.LineWidth(cboILStyle.SelectedIndex) = cboILWidth.SelectedIndex + 1
+		DrawGraph()
+		modified = True
+		btnApplyILStyle.Enabled = False
+	End Sub
+
+	Private Sub btnApplyFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyFont.Click
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "Legend\Item Font"
+				legend.ItemFont = GetFont()
+			Case Is = "Legend\Title Font"
+				legend.TitleFont = GetFont()
+			Case Is = "Title\Font"
+				title.Font = GetFont()
+			Case Is = "X-Axis\Font"
+				xAxis.Font = GetFont()
+			Case Is = "X-Axis\Scale Font"
+				xAxis.ScaleFont = GetFont()
+			Case Is = "Y-Axis\Font"
+				yAxis.Font = GetFont()
+			Case Is = "Y-Axis\Scale Font"
+				yAxis.ScaleFont = GetFont()
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyFont.Enabled = False
+	End Sub
+
+	Private Sub btnApplyText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyText.Click
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "Legend\Title Text"
+				legend.TitleText = txtText.Text
+			Case Is = "Title\Text"
+				title.Text = txtText.Text
+			Case Is = "X-Axis\Text"
+				xAxis.Text = txtText.Text
+			Case Is = "Y-Axis\Text"
+				yAxis.Text = txtText.Text
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyText.Enabled = False
+	End Sub
+
+	Private Sub btnApplyVisibility_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyVisibility.Click
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "Legend\Visibility"
+				legend.Visible = chkVisibility.Checked
+			Case Is = "Title\Visibility"
+				title.Visible = chkVisibility.Checked
+			Case Is = "X-Axis\Caption Visibility"
+				xAxis.Visible = chkVisibility.Checked
+			Case Is = "Y-Axis\Caption Visibility"
+				yAxis.Visible = chkVisibility.Checked
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyVisibility.Enabled = False
+	End Sub
+
+	Private Sub btnApplyLegendItemText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyLegendItemText.Click
+		legend.ItemText(cboLegendItemText.SelectedIndex) = txtLegendItemText.Text
+		DrawGraph()
+		modified = True
+		btnApplyLegendItemText.Enabled = False
+	End Sub
+
+	Private Sub btnApplyScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplyScale.Click
+		' The boxes' Validating handlers have already checked these values.
+		Select Case Tree.SelectedNode.FullPath
+			Case Is = "X-Axis\Scale"
+				xAxis.ScaleMax = Convert.ToDouble(txtScaleMax.Text)
+				xAxis.ScaleMin = Convert.ToDouble(txtScaleMin.Text)
+				xAxis.ScaleIncrement = Convert.ToDouble(txtScaleIncrement.Text)
+				xAxis.ScaleNumberOfDecimals = Convert.ToInt32(txtScaleNumberOfDecimals.Text)
+			Case Is = "Y-Axis\Scale"
+				yAxis.ScaleMax = Convert.ToDouble(txtScaleMax.Text)
+				yAxis.ScaleMin = Convert.ToDouble(txtScaleMin.Text)
+				yAxis.ScaleIncrement = Convert.ToDouble(txtScaleIncrement.Text)
+				yAxis.ScaleNumberOfDecimals = Convert.ToInt32(txtScaleNumberOfDecimals.Text)
+		End Select
+		DrawGraph()
+		modified = True
+		btnApplyScale.Enabled = False
 	End Sub
 
 	''' <summary>
@@ -505,7 +641,7 @@ Partial Public Class frmMain
 		' Initialize the font.
 		Dim Font As New Font("Tahoma", 8.25, FontStyle.Regular)
 		' Measure the string height.
-		Height = Graphics.MeasureString(legend.Item(0), Font).Height
+		Height = Graphics.MeasureString(legend.ItemText(0), Font).Height
 		' Clear the ImageList.
 		ImageListInteractionLines.Images.Clear()
 		' Set the ImageList's size.
@@ -536,7 +672,7 @@ Partial Public Class frmMain
 			Graphics.DrawLine(Pen, 0, Convert.ToInt32((Height - Pen.Width) / 2), 23, Convert.ToInt32((Height - Pen.Width) / 2))
 			' The text starts at x 24, just past the 24-pixel sample line. The legend must hold at
 			' least LineCount items.
-			Graphics.DrawString(legend.Item(i), Font, Brush, 24, 0)
+			Graphics.DrawString(legend.ItemText(i), Font, Brush, 24, 0)
 			ImageListInteractionLines.Images.Add(Image)
 		Next
 		Graphics.Dispose()

@@ -90,4 +90,40 @@ Public Module TestSupport
         Return IO.Path.Combine(IO.Path.GetDirectoryName(GetType(TestSupport).Assembly.Location), "data", name)
     End Function
 
+    ''' <summary>
+    ''' A graph on modMain.m set up the way the wizard ends: two lines below y = 6 on x and y scales
+    ''' of 0 to 10 by 2, so the chart area's top left corner stays empty.
+    ''' </summary>
+    Public Sub DrawTestGraph()
+        If Not m.Visible Then Dialogs(Sub() m.Show())
+        m.lines.SetLineArraySize(2)
+        m.legend.SetItemTextArraySize(2)
+        m.legend.TitleText = "z"
+        m.legend(0) = "Low"
+        m.legend(1) = "High"
+        m.lines.Slope(0) = 0.5
+        m.lines.Intercept(0) = 1
+        m.lines.Slope(1) = -0.3
+        m.lines.Intercept(1) = 4
+        For i As Integer = 0 To 1
+            m.lines.XMin(i) = 0
+            m.lines.XMax(i) = 10
+            m.lines.YMin(i) = 1
+            m.lines.YMax(i) = 6
+        Next
+        m.xAxis.Text = "x"
+        m.yAxis.Text = "y"
+        For Each a As Axis In {m.xAxis, m.yAxis}
+            a.ScaleMin = 0
+            a.ScaleMax = 10
+            a.ScaleIncrement = 2
+            a.ScaleNumberOfDecimals = 0
+        Next
+        m.DefaultGraphSetup()
+    End Sub
+
+    Public Sub SelectNode(ByVal path As String)
+        m.Tree.SelectedNode = m.Tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.FullPath = path)
+    End Sub
+
 End Module
