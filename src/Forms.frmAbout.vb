@@ -79,12 +79,12 @@ Public Class frmAbout
 
     On Error Resume Next
 
-    ' Stop ticks before disposing the form they draw on.
+    ' Stop ticks before closing the form they draw on.
     Timer.Enabled = False
 
     Application.DoEvents()
 
-    Me.Dispose()
+    Me.Close()
 
   End Sub
 
@@ -96,7 +96,7 @@ Public Class frmAbout
 
     Application.DoEvents()
 
-    Me.Dispose()
+    Me.Close()
 
   End Sub
 
@@ -108,7 +108,7 @@ Public Class frmAbout
 
     Application.DoEvents()
 
-    Me.Dispose()
+    Me.Close()
 
   End Sub
 

@@ -28,12 +28,12 @@ Public Class frmModeratorOptions
     ''' </summary>
     Private Sub btnCategorical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCategorical.Click
         UseScale = True
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnContinuous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinuous.Click
         UseScale = False
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class
 End Namespace

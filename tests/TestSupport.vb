@@ -46,7 +46,8 @@ Public Module TestSupport
     ''' </summary>
     Public Function Dialogs(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
-        Dim handled As New HashSet(Of Form)
+        ' Windows already open, such as an outer dialog, are left alone.
+        Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible))
         Dim t As New Timer()
         t.Interval = 100
         AddHandler t.Tick, Sub()
