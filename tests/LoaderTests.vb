@@ -8,10 +8,6 @@ Public Class LoaderTests
         Return VarTemp.Select(Function(v) v.Type).ToArray()
     End Function
 
-    Private Shared Sub SetFilename(ByVal w As frmNewGraphWizard, ByVal file As String)
-        w.GetType().GetField("Filename", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(w, file)
-    End Sub
-
     <Fact>
     Public Sub TabDelimitedWithNameRowLoadsThroughOK()
         OnUi(Sub()

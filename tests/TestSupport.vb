@@ -85,6 +85,13 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Sets the file the wizard's Browse step would have picked.
+    ''' </summary>
+    Public Sub SetFilename(ByVal w As frmNewGraphWizard, ByVal file As String)
+        w.GetType().GetField("Filename", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(w, file)
+    End Sub
+
+    ''' <summary>
     ''' Full path of a file in tests/data, copied beside the test assembly.
     ''' </summary>
     Public Function DataFile(ByVal name As String) As String

@@ -55,7 +55,7 @@ Public Class WizardTests
         modStats.ResetAllGlobalVariables()
         Dim w As New frmNewGraphWizard()
         w.Show()
-        w.GetType().GetField("Filename", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(w, DataFile("wizard.dat"))
+        SetFilename(w, DataFile("wizard.dat"))
         CallPrivate(w, "btnTDOK_Click", w.btnTDOK, EventArgs.Empty)
         w.btnNext.PerformClick()
         Return w
@@ -182,7 +182,7 @@ Public Class WizardTests
                  Dim shown = Dialogs(Sub() m.MenuFileNew.PerformClick(),
                                      Sub(f)
                                          Dim w = DirectCast(f, frmNewGraphWizard)
-                                         w.GetType().GetField("Filename", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(w, DataFile("names.dat"))
+                                         SetFilename(w, DataFile("names.dat"))
                                          CallPrivate(w, "btnTDOK_Click", w.btnTDOK, EventArgs.Empty)
                                          w.btnNext.PerformClick()
                                          w.btnNext.PerformClick()
