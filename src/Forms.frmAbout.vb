@@ -112,5 +112,18 @@ Public Class frmAbout
 
   End Sub
 
+  Private Sub frmAbout_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+    On Error Resume Next
+
+    ' Ticks draw with what is released here, so they stop first.
+    Timer.Enabled = False
+
+    g.Dispose() : g2.Dispose() : g3.Dispose()
+    bit.Dispose() : bit2.Dispose()
+    f.Dispose() : f2.Dispose() : b.Dispose()
+
+  End Sub
+
 End Class
 End Namespace

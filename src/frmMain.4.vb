@@ -190,9 +190,11 @@ Partial Public Class frmMain
                     sFileName = FileNameIn
                 End If
                 If sFileName <> "" Then
-                    Dim fs As New System.IO.FileStream(sFileName, IO.FileMode.Open)
-                    al = bf.Deserialize(fs)
-                    fs.Close()
+                    ' A graph file may come from anyone, so it may name only the types FileSave writes.
+                    bf.Binder = New GraphFileBinder
+                    Using fs As New System.IO.FileStream(sFileName, IO.FileMode.Open)
+                        al = bf.Deserialize(fs)
+                    End Using
                     al.TrimToSize()
                     iGraph = al(0)
                     title = al(1)
@@ -254,9 +256,9 @@ Partial Public Class frmMain
                     al.Add(lines)
                     al.Add(statisticalOutput)
                     al.TrimToSize()
-                    Dim fs As New System.IO.FileStream(sFileName, IO.FileMode.Create)
-                    bf.Serialize(fs, al)
-                    fs.Close()
+                    Using fs As New System.IO.FileStream(sFileName, IO.FileMode.Create)
+                        bf.Serialize(fs, al)
+                    End Using
                     ' --- set modified to false ---
                     modified = False
                     ' --- ---
@@ -292,6 +294,7 @@ Partial Public Class frmMain
                             b = New Bitmap(Graph.Image, Convert.ToInt32(300 * Graph.Image.Width / Graph.Image.HorizontalResolution), Convert.ToInt32(300 * Graph.Image.Height / Graph.Image.VerticalResolution))
                             b.SetResolution(300, 300)
                             b.Save(sFileName, ImageFormat.Bmp)
+                            b.Dispose()
                         Case 3
                             f.Param(0) = e
                             Dim g As ImageCodecInfo = GetEncoderInfo("image/jpeg")
@@ -302,6 +305,7 @@ Partial Public Class frmMain
                             b = New Bitmap(Graph.Image, Convert.ToInt32(300 * Graph.Image.Width / Graph.Image.HorizontalResolution), Convert.ToInt32(300 * Graph.Image.Height / Graph.Image.VerticalResolution))
                             b.SetResolution(300, 300)
                             b.Save(sFileName, g, f)
+                            b.Dispose()
                     End Select
                     Exit Sub
                 End If
@@ -632,5 +636,23 @@ Partial Public Class frmMain
         Me.Tree.EndUpdate()
     End Sub
 
+    ''' <summary>
+    ''' Binds the types of a graph file: those of the objects FileSave writes and of their fields.
+    ''' Any other type stops the reading before an object of it is made.
+    ''' </summary>
+    Private Class GraphFileBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Private Shared ReadOnly GraphFileTypes() As Type = {GetType(ArrayList), GetType(InteractionGraph), GetType(Title), GetType(Axis), GetType(Legend), GetType(ChartArea), GetType(InteractionLines), GetType(StatisticalOutput), GetType(Color), GetType(SizeF), GetType(Font), GetType(FontStyle), GetType(GraphicsUnit)}
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each t As Type In GraphFileTypes
+                If t.FullName = typeName Then Return t
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("The file holds a type that is not part of a graph: " & typeName)
+        End Function
+    End Class
+
 End Class
 End Namespace
+

@@ -13,7 +13,8 @@ Partial Public Class frmMain
 		'be initialized to be the same as Graph.Width,Graph.Height
 		Dim b As Brush
 		' Drawing happens on this off-screen bitmap, which replaces Graph.Image at the end.
-		Dim g As Bitmap = New Bitmap(CInt(iGraph.Size.Width), CInt(iGraph.Size.Height), Graph.CreateGraphics)
+		Dim GraphGraphics As Graphics = Graph.CreateGraphics
+		Dim g As Bitmap = New Bitmap(CInt(iGraph.Size.Width), CInt(iGraph.Size.Height), GraphGraphics)
 		Dim MyBitmap As Graphics = Graphics.FromImage(g)
 		Dim i As Integer
 		Dim TopLabelSpacing As Integer
@@ -43,7 +44,10 @@ Partial Public Class frmMain
 		Dim XTickLoc1 As Integer, YTickLoc1 As Integer
 		Dim XTickLoc2 As Integer, YTickLoc2 As Integer
 		Dim y As Double
+		Dim OldImage As Image = Graph.Image
 		
+		' The picture box's Graphics gave the bitmap its resolution and is no longer needed.
+		GraphGraphics.Dispose()
 		b = New SolidBrush(iGraph.BackColor)
 		p = New Pen(System.Drawing.Color.Black, 1.0!)
 		
@@ -419,6 +423,9 @@ Partial Public Class frmMain
 					If y >= yAxis.ScaleMin And y <= yAxis.ScaleMax Then
 						y1 = y
 						x1 = x
+						' A point found at the last sample is the whole visible part.
+						y2 = y
+						x2 = x
 						FoundPoint = True
 					End If
 				Else
@@ -441,6 +448,10 @@ Partial Public Class frmMain
 					End If
 				End If
 			Next x
+			' No sample lies within the y scale, so the line is not drawn.
+			If Not FoundPoint Then
+				Continue For
+			End If
 			' Data maps to pixels linearly between the recorded tick locations; e.g. x 2.5 on a 0
 			' to 10 scale with ticks at 100 and 400 px lands at 175.
 			y = x1 - xAxis.ScaleMin
@@ -484,6 +495,8 @@ Partial Public Class frmMain
 		Next 
 		
 		Graph.Image = g
+		' The bitmap it replaces is no longer shown.
+		If Not OldImage Is Nothing Then OldImage.Dispose()
 		
 		MyBitmap.Dispose()
 		b.Dispose()

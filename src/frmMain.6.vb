@@ -472,7 +472,7 @@ Partial Public Class frmMain
 		If IsNothing(currentTextBox) = False Then
 			' Copy any selected text to the Clipboard.
 			System.Windows.Forms.Clipboard.SetDataObject(currentTextBox.SelectedText)
-			currentTextBox.Clear()
+			currentTextBox.SelectedText = ""
 		End If
 	End Sub
 
@@ -490,7 +490,8 @@ Partial Public Class frmMain
 	''' Paste text into a text box.
 	''' </summary>
 	Private Sub EditPaste()
-		If IsNothing(currentTextBox) = False Then
+		' Without text on the clipboard there is nothing to paste, so the box stays as it is.
+		If IsNothing(currentTextBox) = False AndAlso Clipboard.ContainsText() Then
 			If currentTextBox.SelectionLength > 0 Then
 				' Assigning Text moves the caret to the start, so the position is saved and
 				' restored. This makes the paste go where the selection was.
@@ -585,7 +586,7 @@ Partial Public Class frmMain
 	Private Sub Size_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtHeight.Validating, txtWidth.Validating
 		If IsNumeric(sender.Text) = True Then
 			' The accepted range is 100 to 2000 inclusive.
-			If Convert.ToInt32(sender.Text) < 100 Or Convert.ToInt32(sender.Text) > 2000 Then
+			If CDbl(sender.Text) < 100 Or CDbl(sender.Text) > 2000 Then
 				MsgBox("Please enter an integer between 100 and 2000.", MsgBoxStyle.Exclamation, "Graph Size")
 				If sender.Name = "txtHeight" Then
 					' The box is reset to the graph's current size rather than left empty.
@@ -630,7 +631,8 @@ Partial Public Class frmMain
 	Private Sub PopulateImageListInteractionLines()
 		' This first bitmap is used only to measure the text height, which then sets the height of
 		' every image.
-		Dim Image As New Bitmap(120, 20, CreateGraphics)
+		Dim FormGraphics As Graphics = CreateGraphics
+		Dim Image As New Bitmap(120, 20, FormGraphics)
 		Dim Graphics As Graphics = Graphics.FromImage(Image)
 		Dim i As Integer
 		Dim Height As Integer
@@ -642,6 +644,8 @@ Partial Public Class frmMain
 		Dim Font As New Font("Tahoma", 8.25, FontStyle.Regular)
 		' Measure the string height.
 		Height = Graphics.MeasureString(legend.ItemText(0), Font).Height
+		Graphics.Dispose()
+		Image.Dispose()
 		' Clear the ImageList.
 		ImageListInteractionLines.Images.Clear()
 		' Set the ImageList's size.
@@ -649,7 +653,7 @@ Partial Public Class frmMain
 		' Create and add the images to the ImageList.
 		For i = 0 To lines.LineCount - 1
 			' Change the image's height.
-			Image = New Bitmap(120, Height, CreateGraphics)
+			Image = New Bitmap(120, Height, FormGraphics)
 			Graphics = Graphics.FromImage(Image)
 			Pen.Color = lines.LineColor(i)
 			Pen.Width = lines.LineWidth(i)
@@ -674,8 +678,11 @@ Partial Public Class frmMain
 			' least LineCount items.
 			Graphics.DrawString(legend.ItemText(i), Font, Brush, 24, 0)
 			ImageListInteractionLines.Images.Add(Image)
+			' The ImageList keeps the bitmap; only the Graphics drawn with is released.
+			Graphics.Dispose()
 		Next
 		Graphics.Dispose()
+		FormGraphics.Dispose()
 		Pen.Dispose()
 		Brush.Dispose()
 		Font.Dispose()

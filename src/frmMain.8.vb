@@ -15,6 +15,7 @@ Partial Public Class frmMain
     Private Sub MenuHelpAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpAbout.Click
         Dim about As New frmAbout
         about.ShowDialog()
+        about.Dispose()
     End Sub
 
     Private Sub MenuHelpOnlineHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpOnlineHelp.Click
@@ -116,6 +117,8 @@ Partial Public Class frmMain
                     str = "1"
                 End If
             Catch ex As Exception
+                ' An empty file fails in LineInput; closing it here lets the welcome write to it.
+                FileClose(1)
                 str = "1"
             End Try
 

@@ -111,6 +111,8 @@ Public Class frmNewGraphWizard
         btnNext.Enabled = False
 
         'allow user to select a data file using the openfiledialog control
+        ' Cleared first, so a cancelled dialog leaves no file name rather than the one picked before.
+        OpenFileDialog.FileName = ""
         OpenFileDialog.ShowDialog()
         If OpenFileDialog.FileName = "" Then
             lblFile.Text = " << no file selected >>"
@@ -187,6 +189,7 @@ Public Class frmNewGraphWizard
                     System.Windows.Forms.Application.DoEvents()
             End Select
         End If
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -448,13 +451,14 @@ Public Class frmNewGraphWizard
     Private Function UniqueVariableName(ByVal NameIn As String) As String
         Dim i As Integer 'counter
 
-        ' Each slot holding the same name adds a "." to the name being checked. For example, "age"
-        ' becomes "age." if "age" exists, and becomes "age.." if a later slot holds "age.". Empty
-        ' slots are skipped.
+        ' Each slot holding the same name adds a "." to the name being checked, and the check
+        ' starts again from the first slot. For example, "age" becomes "age." if "age" exists, and
+        ' "age.." if "age." exists too, in any slot. Empty slots are skipped.
         For i = 0 To VarTemp.Length - 1
             If IsNothing(VarTemp(i)) = False Then
                 If VarTemp(i).Name = NameIn Then
                     NameIn = VarTemp(i).Name & "."
+                    i = -1
                 End If
             End If
         Next
@@ -668,12 +672,11 @@ Public Class frmNewGraphWizard
 
     Private Sub NumbersOnly2(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMissing.TextChanged
         Dim bNeg As Boolean = False 'does existing textbox string have a negative in it?
-        ' A "-" anywhere but the first position drops the last character and moves the caret to
-        ' the end.
+        ' A "-" anywhere but the first position is removed and the caret moves to the end.
         If sender.Text.IndexOf("-") <> -1 Then 'i.e. if currently there is a '-' sign somewhere in the string
             If sender.Text.IndexOf("-") <> 0 Then
-                'the '-' is not at the beginning of the string: remove the last character
-                sender.Text = sender.Text.Substring(0, sender.Text.Length - 1)
+                'the '-' is not at the beginning of the string: remove it
+                sender.Text = sender.Text.Remove(sender.Text.IndexOf("-"), 1)
                 sender.SelectionStart = sender.Text.Length
             End If
         End If
@@ -748,6 +751,7 @@ Public Class frmNewGraphWizard
             btnDependent.Text = ">>"
         End If
         CheckVarsAssigned()
+        g.Dispose()
     End Sub
 
     Private Sub CheckVarsAssigned()
@@ -785,6 +789,7 @@ Public Class frmNewGraphWizard
             btnIndependent.Text = ">>"
         End If
         CheckVarsAssigned()
+        g.Dispose()
     End Sub
 
     Private Sub btnModerator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModerator.Click
@@ -812,6 +817,7 @@ Public Class frmNewGraphWizard
             btnModerator.Text = ">>"
         End If
         CheckVarsAssigned()
+        g.Dispose()
     End Sub
 
     Private Sub btnCovariates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCovariates.Click

@@ -101,9 +101,8 @@ Module modStats
         f2 = RSquare / OneMinusRSquare
         ' f² = R² / (1 − R²) and λ = f²·N. With R² = 0.2 and N = 100, f² = 0.25 and λ = 25.
         lambda = f2 * ValidCaseCount
-        ' The observed significance, not a fixed alpha, sets the critical F, so the power follows
-        ' the significance floor set above.
-        F_Critical = GetFcritical(dfReg, dfResid, Sig)
+        ' The critical F is the one at alpha = .05, the level the confidence intervals use too.
+        F_Critical = GetFcritical(dfReg, dfResid, 0.05)
         NonCentralF = GetNonCentralF(dfReg, dfResid, lambda, F_Critical)
         ObservedPower = GetAreaUnderNormalCurve(NonCentralF)
         Beta = 1.0 - ObservedPower
@@ -232,29 +231,29 @@ Module modStats
         StatsOutput += "                          Lower Bound  Upper Bound" & vbCrLf
         StatsOutput += "                          ------------ ------------" & vbCrLf
 
-        ' Every interval uses n − 2 degrees of freedom, the same df as the significance column in
-        ' GetModelCoefficientOutputLine.
-        StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(0, "(Regression constant)", B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
-        StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(IndependentIndex, Var(IndependentIndex).Name, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+        ' Every interval uses the residual degrees of freedom, n − p*, the same df as the
+        ' significance column in GetModelCoefficientOutputLine.
+        StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(0, "(Regression constant)", B, StandardErrors, dfResid) & vbCrLf
+        StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(IndependentIndex, Var(IndependentIndex).Name, B, StandardErrors, dfResid) & vbCrLf
 
         If Var(ModeratorIndex).Measure = 2 Then
-            StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ModeratorIndex, Var(ModeratorIndex).Name, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
-            StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(InteractionIndex(0), "Interaction term", B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+            StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ModeratorIndex, Var(ModeratorIndex).Name, B, StandardErrors, dfResid) & vbCrLf
+            StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(InteractionIndex(0), "Interaction term", B, StandardErrors, dfResid) & vbCrLf
             If Not CovariateIndex Is Nothing Then
                 For Each ri As Integer In CovariateIndex
-                    StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ri, Var(ri).Name, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+                    StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ri, Var(ri).Name, B, StandardErrors, dfResid) & vbCrLf
                 Next ri
             End If
         Else
             For i = 0 To DummyIndex.Length - 1
-                StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(DummyIndex(i) - 1, "Dummy variable " & i + 1, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+                StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(DummyIndex(i) - 1, "Dummy variable " & i + 1, B, StandardErrors, dfResid) & vbCrLf
             Next i
             For i = 0 To InteractionIndex.Length - 1
-                StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(InteractionIndex(i) - 1, "Interaction term " & i + 1, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+                StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(InteractionIndex(i) - 1, "Interaction term " & i + 1, B, StandardErrors, dfResid) & vbCrLf
             Next i
             If Not CovariateIndex Is Nothing Then
                 For Each ri As Integer In CovariateIndex
-                    StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ri - 1, Var(ri).Name, B, StandardErrors, ValidCaseCount - 2.0) & vbCrLf
+                    StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ri - 1, Var(ri).Name, B, StandardErrors, dfResid) & vbCrLf
                 Next ri
             End If
         End If
@@ -600,7 +599,7 @@ Module modStats
             End If
         End If
 
-        p = GetPval(t, CInt(ValidCaseCount - 2))
+        p = GetPval(t, CInt(ValidCaseCount - GetPredictorCountStar()))
         If Double.IsInfinity(p) Then
             s += "infinity     "
         Else

@@ -35,6 +35,11 @@ Public Class ApplyTests
                  Assert.Equal(1, m.yAxis.ScaleNumberOfDecimals)
                  Assert.Equal(10.0, m.xAxis.ScaleMax)
                  Assert.NotSame(before, m.Graph.Image)
+                 ' The second line (green, y 1 to 4) lies below a scale from 5: it is left out.
+                 m.txtScaleMin.Text = "5"
+                 m.btnApplyScale.PerformClick()
+                 Dim chart = Enumerable.Range(m.chartArea.X, CInt(m.chartArea.Size.Width)).SelectMany(Function(x) Enumerable.Range(m.chartArea.Y, CInt(m.chartArea.Size.Height)).Select(Function(y) Color.FromArgb(Pixel(x, y))))
+                 Assert.DoesNotContain(chart, Function(c) c.G > c.R + 60)
              End Sub)
     End Sub
 

@@ -23,6 +23,13 @@ Public Class MenuTests
                  m.txtText.Select(5, 6)
                  m.MenuEditDelete.PerformClick()
                  Assert.Equal("interinter", m.txtText.Text)
+                 m.txtText.Select(0, 5)
+                 m.MenuEditCut.PerformClick()
+                 Assert.Equal("inter", m.txtText.Text)
+                 ' With no text on the clipboard Paste leaves the box as it is.
+                 Clipboard.Clear()
+                 m.MenuEditPaste.PerformClick()
+                 Assert.Equal("inter", m.txtText.Text)
                  m.btnCancelText.PerformClick()
              End Sub)
     End Sub

@@ -37,13 +37,17 @@ Public Class WizardTests
         Return b
     End Function
 
-    ' The B column of a row in the report's MODEL COEFFICIENTS section.
-    Private Shared Function Coefficient(ByVal label As String) As Double
+    ' The numbers of the report's lines that start with the label, in its section: for a row of
+    ' MODEL COEFFICIENTS, B, Std Error, t, Significance and then the lower and upper 95% bounds.
+    Private Shared Function Numbers(ByVal label As String, Optional ByVal section As String = "MODEL COEFFICIENTS") As Double()
         Dim text As String = m.statisticalOutput.Text
-        text = text.Substring(text.IndexOf("MODEL COEFFICIENTS"))
-        text = text.Substring(0, text.IndexOf("95% CONFIDENCE INTERVALS"))
-        Dim line As String = text.Split(ControlChars.Lf).First(Function(l) l.Trim().StartsWith(label & ": "))
-        Return Double.Parse(line.Substring(line.IndexOf(": ") + 2).Trim().Split(" "c)(0))
+        text = text.Substring(text.IndexOf(section))
+        text = text.Substring(0, text.IndexOf("END " & section))
+        Return text.Split(ControlChars.Lf).Where(Function(l) l.Trim().StartsWith(label & ": ")).SelectMany(Function(l) l.Substring(l.IndexOf(": ") + 2).Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(n) Double.Parse(n))).ToArray()
+    End Function
+
+    Private Shared Function Coefficient(ByVal label As String) As Double
+        Return Numbers(label)(0)
     End Function
 
     Private Shared Sub Near(ByVal expected As Double, ByVal actual As Double)
@@ -100,6 +104,13 @@ Public Class WizardTests
                  Assert.Equal({"x", "y", "z"}, {m.xAxis.Text, m.yAxis.Text, m.legend.TitleText})
                  Assert.True(m.xAxis.ScaleMin <= rows.Min(Function(r) r(1)) - mx AndAlso m.xAxis.ScaleMax >= rows.Max(Function(r) r(1)) - mx)
                  Assert.Contains("Simple Slope: REGISTRATION REQUIRED!", m.statisticalOutput.Text)
+                 ' 22 cases and 5 coefficients leave 17 residual df: significance and bounds use
+                 ' t(17), 2.109816 at 95%, and the power analysis F(.95; 4, 17) = 2.964708.
+                 Dim it = Numbers("Interaction term")
+                 Near(0.266062, it(3))
+                 Near(it(0) - 2.109816 * it(1), it(4))
+                 Near(it(0) + 2.109816 * it(1), it(5))
+                 Near(2.964708, Numbers("Critical F", "POWER ANALYSIS")(0))
 
                  w.btnNext.PerformClick()
                  Assert.False(w.Visible)
