@@ -586,7 +586,7 @@ Partial Public Class frmMain
 	Private Sub Size_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtHeight.Validating, txtWidth.Validating
 		If IsNumeric(sender.Text) = True Then
 			' The accepted range is 100 to 2000 inclusive.
-			If CDbl(sender.Text) < 100 Or CDbl(sender.Text) > 2000 Then
+			If Convert.ToDouble(sender.Text) < 100 Or Convert.ToDouble(sender.Text) > 2000 Then
 				MsgBox("Please enter an integer between 100 and 2000.", MsgBoxStyle.Exclamation, "Graph Size")
 				If sender.Name = "txtHeight" Then
 					' The box is reset to the graph's current size rather than left empty.
