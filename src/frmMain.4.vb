@@ -655,4 +655,3 @@ Partial Public Class frmMain
 
 End Class
 End Namespace
-

@@ -681,7 +681,6 @@ Partial Public Class frmMain
 			' The ImageList keeps the bitmap; only the Graphics drawn with is released.
 			Graphics.Dispose()
 		Next
-		Graphics.Dispose()
 		FormGraphics.Dispose()
 		Pen.Dispose()
 		Brush.Dispose()
