@@ -226,7 +226,7 @@ Partial Public Class frmMain
                 End If
             Else
                 MsgBox("This feature is available only to registered users!", MsgBoxStyle.Information, "Open Graph and Analysis")
-                r.ShowDialog()
+                registerDialog.ShowDialog()
             End If
         Catch ex As Exception
             MsgBox("An error occured while trying to open the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Open Graph and Analysis")
@@ -266,7 +266,7 @@ Partial Public Class frmMain
                 End If
             Else
                 MsgBox("This feature is available only to registered users!", MsgBoxStyle.Information, "Save Graph and Analysis")
-                r.ShowDialog()
+                registerDialog.ShowDialog()
             End If
         Catch ex As Exception
             MsgBox("An error occured while trying to save the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Save Graph and Analysis")
@@ -311,7 +311,7 @@ Partial Public Class frmMain
                 End If
             Else
                 MsgBox("This feature is available only to registered users!", MsgBoxStyle.Information, "Export Graph")
-                r.ShowDialog()
+                registerDialog.ShowDialog()
             End If
         Catch ex As Exception
             MsgBox("An error occured while trying to export the graph." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Export Graph")
@@ -374,7 +374,7 @@ Partial Public Class frmMain
                 End If
             Else
                 MsgBox("This feature is available only to registered users!", MsgBoxStyle.Information, "Print Statistical Output")
-                r.ShowDialog()
+                registerDialog.ShowDialog()
             End If
         Catch ex As Exception
             MsgBox("An error occured while trying to print." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Print Statistical Output")

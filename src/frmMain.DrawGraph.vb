@@ -14,26 +14,26 @@ Partial Public Class frmMain
 		Dim b As Brush
 		' Drawing happens on this off-screen bitmap, which replaces Graph.Image at the end.
 		Dim GraphGraphics As Graphics = Graph.CreateGraphics
-		Dim g As Bitmap = New Bitmap(CInt(iGraph.Size.Width), CInt(iGraph.Size.Height), GraphGraphics)
-		Dim MyBitmap As Graphics = Graphics.FromImage(g)
+		Dim GraphBitmap As Bitmap = New Bitmap(CInt(iGraph.Size.Width), CInt(iGraph.Size.Height), GraphGraphics)
+		Dim BitmapGraphics As Graphics = Graphics.FromImage(GraphBitmap)
 		Dim i As Integer
 		Dim TopLabelSpacing As Integer
 		Dim LeftTickLineLoc As Integer, TopTickLineLoc As Integer
 		Dim SpaceBetweenTickLines As Integer
-		Dim LabelSpace As Integer
-		Dim MaxCharWidth As Integer
+		Dim TickPosition As Integer
+		Dim LegendIndent As Integer
 		Dim p As Pen
-		Dim LegendX As Integer
-		Dim LegendItemText As Integer
+		Dim LegendWidth As Integer
+		Dim LegendItemY As Integer
 		Dim TempString As String
 		Dim TempChars() As String
-		Dim InteractionLines As Integer
+		Dim TickLength As Integer
 		Dim NumberOfScalePositions As Integer
 		Dim ScaleNumber As Double
 		Dim ScaleString As String
 		Dim XTickLoc As Integer
 		Dim YTickLoc As Integer
-		Dim m As Double, b_Renamed As Double
+		Dim Slope As Double, Intercept As Double
 		Dim x As Double
 		Dim x1 As Double
 		Dim x2 As Double
@@ -52,31 +52,31 @@ Partial Public Class frmMain
 		p = New Pen(System.Drawing.Color.Black, 1.0!)
 		
 		' Length in pixels of each tick mark, also kept as a margin beside the chart.
-		InteractionLines = 6
+		TickLength = 6
 		
 		'Clear Graph Output area
-		MyBitmap.Clear(System.Drawing.Color.White)
-		MyBitmap.ResetTransform()
+		BitmapGraphics.Clear(System.Drawing.Color.White)
+		BitmapGraphics.ResetTransform()
 		
 		'Set Graph picture box size
 		Graph.Width = CInt(iGraph.Size.Width)
 		Graph.Height = CInt(iGraph.Size.Height)
 		
 		'Fill in the Graph picture box interior with background color
-		MyBitmap.FillRectangle(b, 0, 0, iGraph.Size.Width, iGraph.Size.Height)
+		BitmapGraphics.FillRectangle(b, 0, 0, iGraph.Size.Width, iGraph.Size.Height)
 		'Draw the border for the graph
 		If iGraph.Border = True Then _
-		  MyBitmap.DrawRectangle(p, 0, 0, iGraph.Size.Width - 1, iGraph.Size.Height - 1)
+		  BitmapGraphics.DrawRectangle(p, 0, 0, iGraph.Size.Width - 1, iGraph.Size.Height - 1)
 		
 		'Draw graph title
 		If title.Visible Then
 			'Set Brush color
 			b = New SolidBrush(Color.Black)
 			'Determine the width of the title
-			title.Size = MyBitmap.MeasureString(title.Text, title.Font)
+			title.Size = BitmapGraphics.MeasureString(title.Text, title.Font)
 			
 			'Check the title space
-			If title.Size.Width > g.Width Then
+			If title.Size.Width > GraphBitmap.Width Then
 				' Only two lines are produced: the words that fit go on the first, all the rest on
 				' the second even if still too wide. If the first word alone is too wide, the
 				' first line is empty. TempString keeps each fitted word plus one space, so its
@@ -86,14 +86,14 @@ Partial Public Class frmMain
 				For i = 0 To TempChars.Length - 1
 					'Use the measure string method of Graphics to get the
 					'length of the string as currently constructed in characters
-					If MyBitmap.MeasureString(TempString & TempChars(i), title.Font).Width > g.Width Then
+					If BitmapGraphics.MeasureString(TempString & TempChars(i), title.Font).Width > GraphBitmap.Width Then
 						'Print a line and replace varibale with rest of title minus the last space
-						MyBitmap.DrawString(Trim(TempString), title.Font, b, (CInt((g.Width - MyBitmap.MeasureString(Trim(TempString), title.Font).Width) / 2)), 0)
+						BitmapGraphics.DrawString(Trim(TempString), title.Font, b, (CInt((GraphBitmap.Width - BitmapGraphics.MeasureString(Trim(TempString), title.Font).Width) / 2)), 0)
 						'Create LeftOverString by removing the characters in TempString from Title.Text
 						TempString = title.Text.Substring(TempString.Length)
 						' The second line sits one title height down; the height is then doubled
 						' so later layout reserves both lines.
-						MyBitmap.DrawString(Trim(TempString), title.Font, b, (CInt((g.Width - MyBitmap.MeasureString(Trim(TempString), title.Font).Width) / 2)), title.Size.Height)
+						BitmapGraphics.DrawString(Trim(TempString), title.Font, b, (CInt((GraphBitmap.Width - BitmapGraphics.MeasureString(Trim(TempString), title.Font).Width) / 2)), title.Size.Height)
 						'Adjust title size
 						title.Size = New SizeF(title.Size.Width, title.Size.Height * 2)
 						Exit For
@@ -102,7 +102,7 @@ Partial Public Class frmMain
 					End If
 				Next 
 			Else
-				MyBitmap.DrawString(title.Text, title.Font, New SolidBrush(Color.Black), (CInt((g.Width - title.Size.Width) / 2)), 0)
+				BitmapGraphics.DrawString(title.Text, title.Font, New SolidBrush(Color.Black), (CInt((GraphBitmap.Width - title.Size.Width) / 2)), 0)
 			End If
 		End If
 		
@@ -111,24 +111,24 @@ Partial Public Class frmMain
 			'Set brush color
 			b = New SolidBrush(Color.Black)
 			'Determine the width of the xAxis
-			xAxis.Size = MyBitmap.MeasureString(xAxis.Text, xAxis.Font)
+			xAxis.Size = BitmapGraphics.MeasureString(xAxis.Text, xAxis.Font)
 			'Make sure xAxis isn't too long for the control
 			If yAxis.Visible Then
-				yAxis.Size = MyBitmap.MeasureString(yAxis.Text, yAxis.Font)
+				yAxis.Size = BitmapGraphics.MeasureString(yAxis.Text, yAxis.Font)
 				' Here LeftTickLineLoc is the rotated y caption's height, the band it takes on the
 				' left; the x caption is centred in the width that remains.
 				LeftTickLineLoc = CInt(yAxis.Size.Height)
 			Else
 				LeftTickLineLoc = 0
 			End If
-			If xAxis.Size.Width > g.Width - LeftTickLineLoc Then
+			If xAxis.Size.Width > GraphBitmap.Width - LeftTickLineLoc Then
 				TempChars = xAxis.Text.Split(Chr(32))
 				TempString = ""
 				For i = 0 To TempChars.Length - 1
-					If MyBitmap.MeasureString(TempString & TempChars(i), xAxis.Font).Width > g.Width - LeftTickLineLoc Then
-						MyBitmap.DrawString(Trim(TempString), xAxis.Font, b, LeftTickLineLoc + (CInt(((g.Width - LeftTickLineLoc) - MyBitmap.MeasureString(Trim(TempString), xAxis.Font).Width) / 2)), g.Height - (xAxis.Size.Height * 2))
+					If BitmapGraphics.MeasureString(TempString & TempChars(i), xAxis.Font).Width > GraphBitmap.Width - LeftTickLineLoc Then
+						BitmapGraphics.DrawString(Trim(TempString), xAxis.Font, b, LeftTickLineLoc + (CInt(((GraphBitmap.Width - LeftTickLineLoc) - BitmapGraphics.MeasureString(Trim(TempString), xAxis.Font).Width) / 2)), GraphBitmap.Height - (xAxis.Size.Height * 2))
 						TempString = xAxis.Text.Substring(TempString.Length)
-						MyBitmap.DrawString(Trim(TempString), xAxis.Font, b, LeftTickLineLoc + (CInt(((g.Width - LeftTickLineLoc) - MyBitmap.MeasureString(Trim(TempString), xAxis.Font).Width) / 2)), g.Height - xAxis.Size.Height)
+						BitmapGraphics.DrawString(Trim(TempString), xAxis.Font, b, LeftTickLineLoc + (CInt(((GraphBitmap.Width - LeftTickLineLoc) - BitmapGraphics.MeasureString(Trim(TempString), xAxis.Font).Width) / 2)), GraphBitmap.Height - xAxis.Size.Height)
 						xAxis.Size = New SizeF(xAxis.Size.Width, xAxis.Size.Height * 2)
 						Exit For
 					Else
@@ -136,7 +136,7 @@ Partial Public Class frmMain
 					End If
 				Next 
 			Else
-				MyBitmap.DrawString(xAxis.Text, xAxis.Font, b, LeftTickLineLoc + (CInt(((g.Width - LeftTickLineLoc) - xAxis.Size.Width) / 2)), g.Height - xAxis.Size.Height)
+				BitmapGraphics.DrawString(xAxis.Text, xAxis.Font, b, LeftTickLineLoc + (CInt(((GraphBitmap.Width - LeftTickLineLoc) - xAxis.Size.Width) / 2)), GraphBitmap.Height - xAxis.Size.Height)
 			End If
 		End If
 		
@@ -144,7 +144,7 @@ Partial Public Class frmMain
 		If yAxis.Visible Then
 			b = New SolidBrush(System.Drawing.Color.Black)
 			'Determine the width of the yAxis
-			yAxis.Size = MyBitmap.MeasureString(yAxis.Text, yAxis.Font)
+			yAxis.Size = BitmapGraphics.MeasureString(yAxis.Text, yAxis.Font)
 			'Make sure yAxis isn't too long for the control
 			If xAxis.Visible Then
 				' LeftTickLineLoc now holds the x caption height set above, doubled if it wrapped,
@@ -158,29 +158,29 @@ Partial Public Class frmMain
 			Else
 				TopTickLineLoc = 0
 			End If
-			If yAxis.Size.Width > g.Height - LeftTickLineLoc - TopTickLineLoc Then
+			If yAxis.Size.Width > GraphBitmap.Height - LeftTickLineLoc - TopTickLineLoc Then
 				TempChars = yAxis.Text.Split(Chr(32))
 				TempString = ""
 				For i = 0 To TempChars.Length - 1
-					If MyBitmap.MeasureString(TempString & TempChars(i), yAxis.Font).Width > g.Height - LeftTickLineLoc - TopTickLineLoc Then
+					If BitmapGraphics.MeasureString(TempString & TempChars(i), yAxis.Font).Width > GraphBitmap.Height - LeftTickLineLoc - TopTickLineLoc Then
 						'Move and rotate the canvas
-						MyBitmap.TranslateTransform(0, g.Height - LeftTickLineLoc - CInt((g.Height - LeftTickLineLoc - TopTickLineLoc - MyBitmap.MeasureString(Trim(TempString), yAxis.Font).Width) / 2))
+						BitmapGraphics.TranslateTransform(0, GraphBitmap.Height - LeftTickLineLoc - CInt((GraphBitmap.Height - LeftTickLineLoc - TopTickLineLoc - BitmapGraphics.MeasureString(Trim(TempString), yAxis.Font).Width) / 2))
 						' With the origin moved to the bottom of the centred span, rotating by -90
 						' degrees makes the text run upward from that point.
-						MyBitmap.RotateTransform(-90)
+						BitmapGraphics.RotateTransform(-90)
 						'Draw the text along the rotated y-axis
-						MyBitmap.DrawString(Trim(TempString), yAxis.Font, b, 0, 0)
+						BitmapGraphics.DrawString(Trim(TempString), yAxis.Font, b, 0, 0)
 						'Update the temporary string to what
 						'remains in the yAxis string
 						TempString = yAxis.Text.Substring(TempString.Length)
 						' Transforms accumulate, so the first line's rotation must be cleared
 						' before placing the second.
-						MyBitmap.ResetTransform()
+						BitmapGraphics.ResetTransform()
 						' The second line starts one single-line height to the right, measured
 						' before the height is doubled below.
-						MyBitmap.TranslateTransform(yAxis.Size.Height, g.Height - LeftTickLineLoc - CInt((g.Height - LeftTickLineLoc - TopTickLineLoc - MyBitmap.MeasureString(Trim(TempString), yAxis.Font).Width) / 2))
-						MyBitmap.RotateTransform(-90)
-						MyBitmap.DrawString(Trim(TempString), yAxis.Font, b, 0, 0)
+						BitmapGraphics.TranslateTransform(yAxis.Size.Height, GraphBitmap.Height - LeftTickLineLoc - CInt((GraphBitmap.Height - LeftTickLineLoc - TopTickLineLoc - BitmapGraphics.MeasureString(Trim(TempString), yAxis.Font).Width) / 2))
+						BitmapGraphics.RotateTransform(-90)
+						BitmapGraphics.DrawString(Trim(TempString), yAxis.Font, b, 0, 0)
 						yAxis.Size = New SizeF(yAxis.Size.Width, yAxis.Size.Height * 2)
 						Exit For
 					Else
@@ -188,10 +188,10 @@ Partial Public Class frmMain
 					End If
 				Next 
 			Else
-				MyBitmap.ResetTransform()
-				MyBitmap.TranslateTransform(0, g.Height - LeftTickLineLoc - CInt((g.Height - LeftTickLineLoc - TopTickLineLoc - yAxis.Size.Width) / 2))
-				MyBitmap.RotateTransform(-90)
-				MyBitmap.DrawString(yAxis.Text, yAxis.Font, b, 0, 0)
+				BitmapGraphics.ResetTransform()
+				BitmapGraphics.TranslateTransform(0, GraphBitmap.Height - LeftTickLineLoc - CInt((GraphBitmap.Height - LeftTickLineLoc - TopTickLineLoc - yAxis.Size.Width) / 2))
+				BitmapGraphics.RotateTransform(-90)
+				BitmapGraphics.DrawString(yAxis.Text, yAxis.Font, b, 0, 0)
 			End If
 		End If
 		
@@ -200,7 +200,7 @@ Partial Public Class frmMain
 		If legend.Visible Then
 			b = New SolidBrush(System.Drawing.Color.Black)
 			'Determine the width of the legend title
-			LegendX = MyBitmap.MeasureString(legend.TitleText, legend.TitleFont).Width
+			LegendWidth = BitmapGraphics.MeasureString(legend.TitleText, legend.TitleFont).Width
 			'Initialize legend item/symbol size
 			SpaceBetweenTickLines = 24
 			For i = 0 To legend.ItemCount - 1
@@ -208,16 +208,16 @@ Partial Public Class frmMain
 				If 8 * lines.LineWidth(i) > SpaceBetweenTickLines Then _
 				  SpaceBetweenTickLines = 8 * lines.LineWidth(i)
 				'Check every legend item text to see if it's
-				'greater than the value for LegendX
-				If MyBitmap.MeasureString(legend(i), legend.ItemFont).Width + SpaceBetweenTickLines + 2 > LegendX Then LegendX = SpaceBetweenTickLines + 2 + MyBitmap.MeasureString(legend(i), legend.ItemFont).Width
+				'greater than the value for LegendWidth
+				If BitmapGraphics.MeasureString(legend(i), legend.ItemFont).Width + SpaceBetweenTickLines + 2 > LegendWidth Then LegendWidth = SpaceBetweenTickLines + 2 + BitmapGraphics.MeasureString(legend(i), legend.ItemFont).Width
 			Next 
 			'Adjust legend size to account for spacing along the
 			'left side of control
 			TopLabelSpacing = 8
-			'Keep in mind, the final value for LegendWidth and LegendX
+			'Keep in mind, the final value for LegendWidth
 			'(as well as LegendItemY initial value) will have to be adjusted
 			'for the left side and top spacing
-			LegendX = LegendX + TopLabelSpacing
+			LegendWidth = LegendWidth + TopLabelSpacing
 			
 			'Handle different conditions by assigning the
 			'Legend.Y =  value then immediately reset the
@@ -225,31 +225,31 @@ Partial Public Class frmMain
 			'Handle the case where… Both Title and X Axis are visible
 			If title.Visible And xAxis.Visible Then
 				legend.Y = CInt(title.Size.Height + TopLabelSpacing)
-				legend.Size = New SizeF(LegendX, g.Height - title.Size.Height - xAxis.Size.Height - TopLabelSpacing)
+				legend.Size = New SizeF(LegendWidth, GraphBitmap.Height - title.Size.Height - xAxis.Size.Height - TopLabelSpacing)
 				'Handle the case where… Only Title is visible
 			ElseIf title.Visible = True Then 
 				legend.Y = CInt(title.Size.Height + TopLabelSpacing)
-				legend.Size = New SizeF(LegendX, g.Height - title.Size.Height - TopLabelSpacing)
+				legend.Size = New SizeF(LegendWidth, GraphBitmap.Height - title.Size.Height - TopLabelSpacing)
 				'Handle the case where… Only X Axis is visible
 			ElseIf xAxis.Visible Then 
 				legend.Y = TopLabelSpacing
-				legend.Size = New SizeF(LegendX, g.Height - xAxis.Size.Height - TopLabelSpacing)
+				legend.Size = New SizeF(LegendWidth, GraphBitmap.Height - xAxis.Size.Height - TopLabelSpacing)
 				'Handle the case where… Neither Title or X Axis is visible
 			Else
 				legend.Y = TopLabelSpacing
-				legend.Size = New SizeF(LegendX, g.Height - TopLabelSpacing)
+				legend.Size = New SizeF(LegendWidth, GraphBitmap.Height - TopLabelSpacing)
 			End If
 			' The legend hugs the right edge; its width is the widest item or its title, plus 8
 			' px.
-			legend.X = g.Width - LegendX
+			legend.X = GraphBitmap.Width - LegendWidth
 			'Reset the transform
-			MyBitmap.ResetTransform()
+			BitmapGraphics.ResetTransform()
 			'Legend title will draw at the top, need to account for title
 			'length and so move drawing plane to the middle
-			MyBitmap.DrawString(legend.TitleText, legend.TitleFont, b, legend.X + CInt((legend.Size.Width - MyBitmap.MeasureString(legend.TitleText, legend.TitleFont).Width) / 2), legend.Y)
+			BitmapGraphics.DrawString(legend.TitleText, legend.TitleFont, b, legend.X + CInt((legend.Size.Width - BitmapGraphics.MeasureString(legend.TitleText, legend.TitleFont).Width) / 2), legend.Y)
 			'Increment legend items’ y-coordinate to just below the legend title
-			LegendItemText = CInt(legend.Y + MyBitmap.MeasureString(legend.TitleText, legend.TitleFont).Height + 12)
-			MaxCharWidth = 4
+			LegendItemY = CInt(legend.Y + BitmapGraphics.MeasureString(legend.TitleText, legend.TitleFont).Height + 12)
+			LegendIndent = 4
 			For i = 0 To legend.ItemCount - 1
 				p = New Pen(Color.Black, 3)
 				p.Color = lines.LineColor(i)
@@ -268,10 +268,10 @@ Partial Public Class frmMain
 						p.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDotDot
 					Case Else
 				End Select
-				MyBitmap.DrawLine(p, legend.X + MaxCharWidth, LegendItemText, legend.X + MaxCharWidth + SpaceBetweenTickLines, LegendItemText)
-				MyBitmap.DrawString(legend(i), legend.ItemFont, b, legend.X + MaxCharWidth + SpaceBetweenTickLines + 2, LegendItemText - 7)
+				BitmapGraphics.DrawLine(p, legend.X + LegendIndent, LegendItemY, legend.X + LegendIndent + SpaceBetweenTickLines, LegendItemY)
+				BitmapGraphics.DrawString(legend(i), legend.ItemFont, b, legend.X + LegendIndent + SpaceBetweenTickLines + 2, LegendItemY - 7)
 				' Items are spaced at 1.25 times their text height.
-				LegendItemText = CInt(LegendItemText + (MyBitmap.MeasureString(legend(i), legend.ItemFont).Height * 1.25))
+				LegendItemY = CInt(LegendItemY + (BitmapGraphics.MeasureString(legend(i), legend.ItemFont).Height * 1.25))
 			Next 
 		End If
 		
@@ -282,8 +282,8 @@ Partial Public Class frmMain
 			' Fixed decimals with a leading zero, no grouping or parentheses; e.g. 0.5 with two
 			' decimals reads 0.50.
 			ScaleString = FormatNumber(ScaleNumber, yAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False)
-			If MyBitmap.MeasureString(ScaleString, yAxis.ScaleFont).Width > TopTickLineLoc Then _
-			  TopTickLineLoc = MyBitmap.MeasureString(ScaleString, yAxis.ScaleFont).Width
+			If BitmapGraphics.MeasureString(ScaleString, yAxis.ScaleFont).Width > TopTickLineLoc Then _
+			  TopTickLineLoc = BitmapGraphics.MeasureString(ScaleString, yAxis.ScaleFont).Width
 		Next 
 		
 		TopTickLineLoc = TopTickLineLoc + 10
@@ -298,52 +298,52 @@ Partial Public Class frmMain
 		If yAxis.Visible Then
 			' The chart starts after the y caption band, the widest y label plus 10 px, and the 6
 			' px tick length.
-			chartArea.X = yAxis.Size.Height + TopTickLineLoc + InteractionLines
+			chartArea.X = yAxis.Size.Height + TopTickLineLoc + TickLength
 		Else
-			chartArea.X = LeftTickLineLoc + TopTickLineLoc + InteractionLines
+			chartArea.X = LeftTickLineLoc + TopTickLineLoc + TickLength
 		End If
 		
 		If yAxis.Visible And legend.Visible Then
 			' NumberOfScalePositions briefly holds the chart width in pixels; e.g. a 500 px
 			' bitmap, 15 px y caption, 100 px legend, 6 px ticks and 40 px of labels leave 339 px.
-			NumberOfScalePositions = g.Width - yAxis.Size.Height - legend.Size.Width - InteractionLines - TopTickLineLoc
+			NumberOfScalePositions = GraphBitmap.Width - yAxis.Size.Height - legend.Size.Width - TickLength - TopTickLineLoc
 		Else
 			If yAxis.Visible Then
-				NumberOfScalePositions = g.Width - yAxis.Size.Height - LeftTickLineLoc - InteractionLines - TopTickLineLoc
+				NumberOfScalePositions = GraphBitmap.Width - yAxis.Size.Height - LeftTickLineLoc - TickLength - TopTickLineLoc
 			ElseIf legend.Visible Then 
-				NumberOfScalePositions = g.Width - legend.Size.Width - LeftTickLineLoc - InteractionLines - TopTickLineLoc
+				NumberOfScalePositions = GraphBitmap.Width - legend.Size.Width - LeftTickLineLoc - TickLength - TopTickLineLoc
 			Else
-				NumberOfScalePositions = g.Width - LeftTickLineLoc - LeftTickLineLoc - InteractionLines - TopTickLineLoc
+				NumberOfScalePositions = GraphBitmap.Width - LeftTickLineLoc - LeftTickLineLoc - TickLength - TopTickLineLoc
 			End If
 		End If
 		
 		If xAxis.Visible And title.Visible Then
 			' The height leaves room for the captions, the 8 px top gap, the ticks and one line of
 			' x scale labels plus 10 px.
-			chartArea.Size = New SizeF(NumberOfScalePositions, g.Height - xAxis.Size.Height - title.Size.Height - LeftTickLineLoc - InteractionLines - (MyBitmap.MeasureString("0",xAxis.ScaleFont).Height + 10))
+			chartArea.Size = New SizeF(NumberOfScalePositions, GraphBitmap.Height - xAxis.Size.Height - title.Size.Height - LeftTickLineLoc - TickLength - (BitmapGraphics.MeasureString("0",xAxis.ScaleFont).Height + 10))
 		ElseIf xAxis.Visible Then 
-			chartArea.Size = New SizeF(NumberOfScalePositions, g.Height - xAxis.Size.Height - LeftTickLineLoc - InteractionLines - (MyBitmap.MeasureString("0",xAxis.ScaleFont).Height + 10))
+			chartArea.Size = New SizeF(NumberOfScalePositions, GraphBitmap.Height - xAxis.Size.Height - LeftTickLineLoc - TickLength - (BitmapGraphics.MeasureString("0",xAxis.ScaleFont).Height + 10))
 		ElseIf title.Visible Then 
-			chartArea.Size = New SizeF(NumberOfScalePositions, g.Height - title.Size.Height - LeftTickLineLoc - LeftTickLineLoc - InteractionLines - (MyBitmap.MeasureString("0",xAxis.ScaleFont).Height + 10))
+			chartArea.Size = New SizeF(NumberOfScalePositions, GraphBitmap.Height - title.Size.Height - LeftTickLineLoc - LeftTickLineLoc - TickLength - (BitmapGraphics.MeasureString("0",xAxis.ScaleFont).Height + 10))
 		Else
-			chartArea.Size = New SizeF(NumberOfScalePositions, g.Height - LeftTickLineLoc - LeftTickLineLoc - InteractionLines - (MyBitmap.MeasureString("0", xAxis.ScaleFont).Height + 10))
+			chartArea.Size = New SizeF(NumberOfScalePositions, GraphBitmap.Height - LeftTickLineLoc - LeftTickLineLoc - TickLength - (BitmapGraphics.MeasureString("0", xAxis.ScaleFont).Height + 10))
 		End If
 		
 		'Set brush color, reset mybitmap and clear the graph area
 		b = New SolidBrush(chartArea.BackColor)
-		MyBitmap.ResetTransform()
+		BitmapGraphics.ResetTransform()
 		
 		'fill chart area interior with background color
-		MyBitmap.FillRectangle(b, chartArea.X, chartArea.Y, chartArea.Size.Width, chartArea.Size.Height)
+		BitmapGraphics.FillRectangle(b, chartArea.X, chartArea.Y, chartArea.Size.Width, chartArea.Size.Height)
 		
 		p = New Pen(Color.Black, 2)
 		
 		'draw chart area border
 		If chartArea.Border Then
-			MyBitmap.DrawRectangle(p, chartArea.X, chartArea.Y, chartArea.Size.Width, chartArea.Size.Height)
+			BitmapGraphics.DrawRectangle(p, chartArea.X, chartArea.Y, chartArea.Size.Width, chartArea.Size.Height)
 		Else
-			MyBitmap.DrawLine(p, chartArea.X, chartArea.Y + chartArea.Size.Height, chartArea.X + chartArea.Size.Width, chartArea.Y + chartArea.Size.Height)
-			MyBitmap.DrawLine(p, chartArea.X, chartArea.Y, chartArea.X, chartArea.Y + chartArea.Size.Height)
+			BitmapGraphics.DrawLine(p, chartArea.X, chartArea.Y + chartArea.Size.Height, chartArea.X + chartArea.Size.Width, chartArea.Y + chartArea.Size.Height)
+			BitmapGraphics.DrawLine(p, chartArea.X, chartArea.Y, chartArea.X, chartArea.Y + chartArea.Size.Height)
 		End If
 		
 		'Calculate ScaleX and ScaleY positions
@@ -352,45 +352,45 @@ Partial Public Class frmMain
 		' needed, or the spacing below divides by zero.
 		NumberOfScalePositions = CInt(((xAxis.ScaleMax - xAxis.ScaleMin)/ xAxis.ScaleIncrement) + 1)
 		SpaceBetweenTickLines = CInt(((chartArea.Size.Width - LeftTickLineLoc * 2) / (NumberOfScalePositions - 1)))
-		LabelSpace = chartArea.X + LeftTickLineLoc
-		xAxis.ScaleMinLoc = LabelSpace
+		TickPosition = chartArea.X + LeftTickLineLoc
+		xAxis.ScaleMinLoc = TickPosition
 		
 		'Draw x axis tick lines
 		ScaleNumber = xAxis.ScaleMin
 		p = New Pen(Color.Black, 2)
 		b = New SolidBrush(Color.Black)
 		For i = 0 To NumberOfScalePositions - 1
-			MyBitmap.DrawLine(p, LabelSpace, chartArea.Y + chartArea.Size.Height, LabelSpace, chartArea.Y + chartArea.Size.Height + InteractionLines)
+			BitmapGraphics.DrawLine(p, TickPosition, chartArea.Y + chartArea.Size.Height, TickPosition, chartArea.Y + chartArea.Size.Height + TickLength)
 			'Draw Value positions
-			XTickLoc = CInt(LabelSpace - (MyBitmap.MeasureString(FormatNumber(ScaleNumber, xAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), xAxis.ScaleFont).Width / 2))
-			MyBitmap.DrawString(FormatNumber(ScaleNumber, xAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), xAxis.ScaleFont, b, XTickLoc, chartArea.Y + chartArea.Size.Height + InteractionLines + 2)
+			XTickLoc = CInt(TickPosition - (BitmapGraphics.MeasureString(FormatNumber(ScaleNumber, xAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), xAxis.ScaleFont).Width / 2))
+			BitmapGraphics.DrawString(FormatNumber(ScaleNumber, xAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), xAxis.ScaleFont, b, XTickLoc, chartArea.Y + chartArea.Size.Height + TickLength + 2)
 			ScaleNumber = ScaleNumber + xAxis.ScaleIncrement
 			' Spacing is rounded to whole pixels, so the last tick may not sit at the right edge;
 			' ScaleMaxLoc records where it actually landed.
-			xAxis.ScaleMaxLoc = LabelSpace
-			LabelSpace = LabelSpace + SpaceBetweenTickLines
+			xAxis.ScaleMaxLoc = TickPosition
+			TickPosition = TickPosition + SpaceBetweenTickLines
 		Next 
 		
 		NumberOfScalePositions = CInt((yAxis.ScaleMax - yAxis.ScaleMin) / yAxis.ScaleIncrement + 1)
 		SpaceBetweenTickLines = CInt((chartArea.Size.Height - LeftTickLineLoc * 2) / (NumberOfScalePositions - 1))
-		LabelSpace = chartArea.Y + LeftTickLineLoc
+		TickPosition = chartArea.Y + LeftTickLineLoc
 		' The y scale runs from ScaleMax at the top down to ScaleMin, whose location is the last
 		' tick drawn.
-		yAxis.ScaleMaxLoc = LabelSpace
+		yAxis.ScaleMaxLoc = TickPosition
 		
 		'Draw y axis tick lines
 		ScaleNumber = yAxis.ScaleMax
 		p = New Pen(System.Drawing.Color.Black, 2)
 		b = New SolidBrush(System.Drawing.Color.Black)
 		For i = 0 To NumberOfScalePositions - 1
-			MyBitmap.DrawLine(p, chartArea.X - InteractionLines, LabelSpace, chartArea.X, LabelSpace)
+			BitmapGraphics.DrawLine(p, chartArea.X - TickLength, TickPosition, chartArea.X, TickPosition)
 			'Draw y scale positions
-			YTickLoc = CInt((chartArea.X - InteractionLines) - MyBitmap.MeasureString(FormatNumber(ScaleNumber, yAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), yAxis.ScaleFont).Width)
+			YTickLoc = CInt((chartArea.X - TickLength) - BitmapGraphics.MeasureString(FormatNumber(ScaleNumber, yAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), yAxis.ScaleFont).Width)
 			' The label is centred on its tick using the height of a single digit.
-			MyBitmap.DrawString(FormatNumber(ScaleNumber, yAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), yAxis.ScaleFont, b, YTickLoc, LabelSpace - (MyBitmap.MeasureString("0", yAxis.ScaleFont).Height / 2))
+			BitmapGraphics.DrawString(FormatNumber(ScaleNumber, yAxis.ScaleNumberOfDecimals, TriState.True, TriState.False, TriState.False), yAxis.ScaleFont, b, YTickLoc, TickPosition - (BitmapGraphics.MeasureString("0", yAxis.ScaleFont).Height / 2))
 			ScaleNumber = ScaleNumber - yAxis.ScaleIncrement
-			yAxis.ScaleMinLoc = LabelSpace
-			LabelSpace = LabelSpace + SpaceBetweenTickLines
+			yAxis.ScaleMinLoc = TickPosition
+			TickPosition = TickPosition + SpaceBetweenTickLines
 		Next 
 		
 		For i = 0 To lines.LineCount - 1
@@ -408,8 +408,8 @@ Partial Public Class frmMain
 			'Calculate slope and intercept of the individual interaction
 			'lines so we’ll know whether or not the x values point
 			'is an element of the line
-			m = modMain.m.lines.Slope(i)
-			b_Renamed = modMain.m.lines.Intercept(i)
+			Slope = MainForm.lines.Slope(i)
+			Intercept = MainForm.lines.Intercept(i)
 			FoundPoint = False
 			' This is data units per pixel between the first and last x ticks, so the scan below
 			' samples once per pixel; e.g. a 0 to 10 scale over 300 px steps by 1/30.
@@ -418,7 +418,7 @@ Partial Public Class frmMain
 			'fits within the interaction graph, if none is found then
 			'we’ll just not draw the line
 			For x = xAxis.ScaleMin To xAxis.ScaleMax Step XIncrement
-				y = (m * x) + b_Renamed
+				y = (Slope * x) + Intercept
 				If Not FoundPoint Then
 					If y >= yAxis.ScaleMin And y <= yAxis.ScaleMax Then
 						y1 = y
@@ -435,13 +435,13 @@ Partial Public Class frmMain
 						' Stepping back half a step puts the end near the crossing point; it may
 						' still pass the scale by up to half a step's change in y.
 						x = x - (XIncrement / 2)
-						y = (m * x) + b_Renamed
+						y = (Slope * x) + Intercept
 						y2 = y
 						x2 = x
 						Exit For
 					ElseIf y > yAxis.ScaleMax Then 
 						x = x - (XIncrement / 2)
-						y = (m * x) + b_Renamed
+						y = (Slope * x) + Intercept
 						y2 = y
 						x2 = x
 						Exit For
@@ -487,18 +487,18 @@ Partial Public Class frmMain
 			
 			' The smoothing mode stays set for the lines drawn after this one.
 			If lines.AntiAlias = True Then
-				MyBitmap.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+				BitmapGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 			Else
-				MyBitmap.SmoothingMode = Drawing2D.SmoothingMode.Default
+				BitmapGraphics.SmoothingMode = Drawing2D.SmoothingMode.Default
 			End If
-			MyBitmap.DrawLine(p, XTickLoc1, YTickLoc1, XTickLoc2, YTickLoc2)
+			BitmapGraphics.DrawLine(p, XTickLoc1, YTickLoc1, XTickLoc2, YTickLoc2)
 		Next 
 		
-		Graph.Image = g
+		Graph.Image = GraphBitmap
 		' The bitmap it replaces is no longer shown.
 		If Not OldImage Is Nothing Then OldImage.Dispose()
 		
-		MyBitmap.Dispose()
+		BitmapGraphics.Dispose()
 		b.Dispose()
 		p.Dispose()
 		Call SetCondition(1) 'Reset (turn off) clean graph flag

@@ -23,7 +23,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub MenuHelpRegisterNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpRegisterNow.Click
-        r.ShowDialog()
+        registerDialog.ShowDialog()
     End Sub
 #End Region
 

@@ -39,7 +39,7 @@ Partial Public Class frmMain
 	''' This form's constructor runs while frmMain is being constructed. An exception there means
 	''' frmMain is never created.
 	''' </summary>
-	Private r As New frmRegister()
+	Private registerDialog As New frmRegister()
 
 #Region " Windows Form Designer generated code "
 

@@ -23,16 +23,16 @@ Public Class frmModeratorOptions
     End Sub
 
     ''' <summary>
-    ''' The form has no control box, so these two buttons are the only way to close it. UseScale is
+    ''' The form has no control box, so these two buttons are the only way to close it. UseCategories is
     ''' True for Categorical and False for Continuous.
     ''' </summary>
     Private Sub btnCategorical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCategorical.Click
-        UseScale = True
+        UseCategories = True
         Me.Close()
     End Sub
 
     Private Sub btnContinuous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinuous.Click
-        UseScale = False
+        UseCategories = False
         Me.Close()
     End Sub
 End Class

@@ -32,13 +32,13 @@ Public Class frmNewGraphWizard
         ElseIf WizardStep < 6 Then
             ' Before step 6, closing has the same effect as Cancel. From step 6 on,
             ' SetCondition(0) is skipped.
-            m.SetCondition(0)
+            MainForm.SetCondition(0)
         End If
     End Sub
 
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        m.SetCondition(0)
+        MainForm.SetCondition(0)
         Me.Close()
     End Sub
 
@@ -71,7 +71,7 @@ Public Class frmNewGraphWizard
                 ElseIf Var(ModeratorIndex).Measure = VARIABLEMEASURE_ORDINAL Then
                     Dim f As New frmModeratorOptions
                     f.ShowDialog()
-                    If UseScale = True Then
+                    If UseCategories = True Then
                         ShowModeratorValues()
                     Else
                         Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE
@@ -97,7 +97,6 @@ Public Class frmNewGraphWizard
         Dim g As System.Drawing.Graphics
         g = lblFile.CreateGraphics()
         Dim Length, Start As Short
-        Dim result As System.Drawing.SizeF
         Dim tmpFN As String 'temporary filename
         Dim FN As String = "" 'final filename
 
@@ -212,7 +211,6 @@ Public Class frmNewGraphWizard
     Private Function ListwiseCompleteCount() As Integer
         Dim d, e As Integer 'counters
         Dim MissingFlag As Boolean
-        Dim MissingValue As Double = VALUE_MISSING
         Dim ListwiseCount As Integer
         Dim VarIndex(2) As Integer
         VarIndex(DEPENDENT_INDEX) = DependentIndex
@@ -230,7 +228,7 @@ Public Class frmNewGraphWizard
         For d = 0 To Variable.NumberOfCases - 1
             MissingFlag = False
             For e = 0 To VarIndex.Length - 1
-                If VarTemp(VarIndex(e))(d) = MissingValue Then
+                If VarTemp(VarIndex(e))(d) = VALUE_MISSING Then
                     MissingFlag = True
                     Exit For
                 End If
@@ -655,10 +653,10 @@ Public Class frmNewGraphWizard
         End If
     End Sub
 
-    Private Sub NumbersOnly1(ByVal sender As Object, _
+    Private Sub txtMissing_KeyPress(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMissing.KeyPress
-        ' Digits, control keys, one "." and one "-" are allowed. NumbersOnly2 and NumbersOnly3
-        ' enforce where they may appear.
+        ' Digits, control keys, one "." and one "-" are allowed. txtMissing_TextChanged and
+        ' txtMissing_Validating enforce where they may appear.
         If Not Char.IsControl(e.KeyChar) And Not Char.IsDigit(e.KeyChar) Then 'allow only digits and control characters
             If CStr(e.KeyChar) = "." Then 'allow one decimal point
                 If sender.Text.IndexOf(".") <> -1 Then e.Handled = True
@@ -670,8 +668,7 @@ Public Class frmNewGraphWizard
         End If
     End Sub
 
-    Private Sub NumbersOnly2(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMissing.TextChanged
-        Dim bNeg As Boolean = False 'does existing textbox string have a negative in it?
+    Private Sub txtMissing_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMissing.TextChanged
         ' A "-" anywhere but the first position is removed and the caret moves to the end.
         If sender.Text.IndexOf("-") <> -1 Then 'i.e. if currently there is a '-' sign somewhere in the string
             If sender.Text.IndexOf("-") <> 0 Then
@@ -682,7 +679,7 @@ Public Class frmNewGraphWizard
         End If
     End Sub
 
-    Private Sub NumbersOnly3(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMissing.Validating
+    Private Sub txtMissing_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMissing.Validating
         ' Tag holds the designer default -999999, so text that does not parse as a number reverts
         ' to it.
         If IsNumeric(sender.Text) Then 'if user makes number illegal ( aa-8.32-32..1 )
@@ -1074,7 +1071,7 @@ Public Class frmNewGraphWizard
         Me.Invalidate()
         System.Windows.Forms.Application.DoEvents()
         modStats.StartTime = Now
-        m.centerVariables = chkCenterVariables.Checked
+        MainForm.centerVariables = chkCenterVariables.Checked
 
         ' A categorical moderator keeps only the cases whose value was picked. A kept case
         ' never moves up, so the cases are packed in place.
@@ -1094,7 +1091,7 @@ Public Class frmNewGraphWizard
 
         ' Centring comes before the products are formed. The dependent and a categorical
         ' moderator stay as they are.
-        If m.centerVariables = True Then
+        If MainForm.centerVariables = True Then
             ComputeMeansAndSums()
             For j = 1 To Var.Length - 1
                 If j <> ModeratorIndex Or Moderator.Measure = VARIABLEMEASURE_SCALE Then
@@ -1157,16 +1154,16 @@ Public Class frmNewGraphWizard
             Next
             Moderator.RegressionLevelValues = Levels
         End If
-        m.lines.SetLineArraySize(Levels.Length)
-        m.legend.SetItemTextArraySize(Levels.Length)
+        MainForm.lines.SetLineArraySize(Levels.Length)
+        MainForm.legend.SetItemTextArraySize(Levels.Length)
         For i = 0 To Levels.Length - 1
             If Moderator.Measure = VARIABLEMEASURE_SCALE Then
-                m.legend(i) = LevelText(i)
+                MainForm.legend(i) = LevelText(i)
             Else
-                m.legend(i) = CStr(Levels(i))
+                MainForm.legend(i) = CStr(Levels(i))
             End If
         Next
-        m.legend.TitleText = Moderator.Name
+        MainForm.legend.TitleText = Moderator.Name
 
         DoInitialStatisticalComputations()
         ProgressBar3.Value = 70
@@ -1177,19 +1174,19 @@ Public Class frmNewGraphWizard
         ' variable and every line's ends.
         YLow = Var(DependentIndex).Min
         YHigh = Var(DependentIndex).Max
-        For i = 0 To m.lines.LineCount - 1
-            m.lines.XMin(i) = Var(IndependentIndex).Min
-            m.lines.XMax(i) = Var(IndependentIndex).Max
-            m.lines.YMin(i) = m.lines.Slope(i) * m.lines.XMin(i) + m.lines.Intercept(i)
-            m.lines.YMax(i) = m.lines.Slope(i) * m.lines.XMax(i) + m.lines.Intercept(i)
-            YLow = Math.Min(YLow, Math.Min(m.lines.YMin(i), m.lines.YMax(i)))
-            YHigh = Math.Max(YHigh, Math.Max(m.lines.YMin(i), m.lines.YMax(i)))
+        For i = 0 To MainForm.lines.LineCount - 1
+            MainForm.lines.XMin(i) = Var(IndependentIndex).Min
+            MainForm.lines.XMax(i) = Var(IndependentIndex).Max
+            MainForm.lines.YMin(i) = MainForm.lines.Slope(i) * MainForm.lines.XMin(i) + MainForm.lines.Intercept(i)
+            MainForm.lines.YMax(i) = MainForm.lines.Slope(i) * MainForm.lines.XMax(i) + MainForm.lines.Intercept(i)
+            YLow = Math.Min(YLow, Math.Min(MainForm.lines.YMin(i), MainForm.lines.YMax(i)))
+            YHigh = Math.Max(YHigh, Math.Max(MainForm.lines.YMin(i), MainForm.lines.YMax(i)))
         Next
-        m.xAxis.Text = Var(IndependentIndex).Name
-        m.yAxis.Text = Var(DependentIndex).Name
-        FitAxisScale(m.xAxis, Var(IndependentIndex).Min, Var(IndependentIndex).Max)
-        FitAxisScale(m.yAxis, YLow, YHigh)
-        m.DefaultGraphSetup()
+        MainForm.xAxis.Text = Var(IndependentIndex).Name
+        MainForm.yAxis.Text = Var(DependentIndex).Name
+        FitAxisScale(MainForm.xAxis, Var(IndependentIndex).Min, Var(IndependentIndex).Max)
+        FitAxisScale(MainForm.yAxis, YLow, YHigh)
+        MainForm.DefaultGraphSetup()
         ProgressBar3.Value = 100
 
         lblProcessingData.Text = "Processing Complete."

@@ -24,7 +24,7 @@ Module modMain
     Public Const VARIABLEMEASURE_ORDINAL As Byte = 1
     Public Const VARIABLEMEASURE_SCALE As Byte = 2
 
-    Public m As New frmMain
+    Public MainForm As New frmMain
     Dim splash As New frmSplash
     Public Registered As Boolean = False
     Public Var() As Variable
@@ -36,7 +36,7 @@ Module modMain
     Public DummyIndex() As Integer
     Public CovariateIndex() As Integer
     Public RegressionValue() As Double
-    Public UseScale As Boolean
+    Public UseCategories As Boolean
     Private ProductID As String
 
     Sub Main()
@@ -54,7 +54,7 @@ Module modMain
         ' Registered is set before either dialog opens so both forms can read it; Main returns
         ' only when the main window closes.
         splash.ShowDialog()
-        m.ShowDialog()
+        MainForm.ShowDialog()
     End Sub
 
     Private Function LoadKey() As String

@@ -34,7 +34,7 @@ Module modStats
         DummyIndex = Nothing
         CovariateIndex = Nothing
         RegressionValue = Nothing
-        UseScale = False
+        UseCategories = False
 
         SS = Nothing
         SSwithoutIntTerm = Nothing
@@ -260,7 +260,7 @@ Module modStats
 
         StatsOutput += vbCrLf & vbCrLf
 
-        If m.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
+        If MainForm.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
 
         StatsOutput += "**************************** END MODEL COEFFICIENTS ****************************" & vbCrLf & vbCrLf & vbCrLf & vbCrLf
 
@@ -280,7 +280,7 @@ Module modStats
 
             If Var(ModeratorIndex).Measure = 2 Then
 
-                StatsOutput += "                     Level of the Moderator: " & m.legend(i) & vbCrLf
+                StatsOutput += "                     Level of the Moderator: " & MainForm.legend(i) & vbCrLf
 
                 ModeratorValue = Var(ModeratorIndex).RegressionLevelValues(i)
 
@@ -289,8 +289,8 @@ Module modStats
                 slope = bX1 + bLast * ModeratorValue
                 intercept = B(2, 0) * ModeratorValue + B(0, 0)
 
-                m.lines.Slope(i) = slope
-                m.lines.Intercept(i) = intercept
+                MainForm.lines.Slope(i) = slope
+                MainForm.lines.Intercept(i) = intercept
 
                 ' The slope's standard error is sqrt(var B1 + 2·M·cov(B1,B3) + M²·var B3), the
                 ' variance of B1 + B3·M.
@@ -307,7 +307,7 @@ Module modStats
 
             Else
 
-                StatsOutput += "                    Moderator Category Code: " & m.legend(i) & vbCrLf
+                StatsOutput += "                    Moderator Category Code: " & MainForm.legend(i) & vbCrLf
 
                 intercept = B(0, 0)
                 slope = B(1, 0)
@@ -333,8 +333,8 @@ Module modStats
                     regressorIndex -= 1
                 End If
 
-                m.lines.Slope(i) = slope
-                m.lines.Intercept(i) = intercept
+                MainForm.lines.Slope(i) = slope
+                MainForm.lines.Intercept(i) = intercept
 
                 sset = Math.Sqrt(sset)
 
@@ -374,7 +374,7 @@ Module modStats
                 StatsOutput += "             95% CI around the Simple Slope: REGISTRATION REQUIRED!" & vbCrLf & vbCrLf
             End If
 
-            If m.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
+            If MainForm.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
 
             If i < 9 Then
                 StatsOutput += "********************************** END LINE " & i + 1 & " **********************************" & vbCrLf & vbCrLf & vbCrLf & vbCrLf
@@ -389,7 +389,7 @@ Module modStats
         StatsOutput += "                          ---------- ---------- ---------- ---------- ----------" & vbCrLf
         StatsOutput += GetDescriptiveStatisticsOutputLines(ValidCaseCount) & vbCrLf
 
-        If m.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
+        If MainForm.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
 
         StatsOutput += "************************** END DESCRIPTIVE STATISTICS **************************" & vbCrLf & vbCrLf & vbCrLf & vbCrLf
 
@@ -397,7 +397,7 @@ Module modStats
         StatsOutput += "********************************* CORRELATIONS *********************************" & vbCrLf & vbCrLf
         StatsOutput += GetCorrelationsOutputLines(CorMatBeforeComputations)
 
-        If m.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
+        If MainForm.centerVariables = True Then StatsOutput += "  NOTE: Continuous predictors were centered prior to computing these values!" & vbCrLf & vbCrLf
         StatsOutput += "******************************* END CORRELATIONS *******************************" & vbCrLf & vbCrLf & vbCrLf
 
         Span = Now.Subtract(StartTime)
@@ -411,8 +411,8 @@ Module modStats
         StatsOutput += "Copyright (c) 2006-2012 by Alex M. Sample, Ph.D. All Rights Reserved." & vbCrLf & vbCrLf
         StatsOutput += "########################### END INTERACTION ANALYSIS ###########################"
 
-        m.statisticalOutput.Text = StatsOutput
-        m.SetStatisticalOutputText(StatsOutput)  ' used to establish historical record for print function
+        MainForm.statisticalOutput.Text = StatsOutput
+        MainForm.SetStatisticalOutputText(StatsOutput)  ' used to establish historical record for print function
 
     End Sub
 

@@ -1,7 +1,7 @@
 Public Class ApplyTests
 
     Private Shared Function Pixel(ByVal x As Integer, ByVal y As Integer) As Integer
-        Return DirectCast(m.Graph.Image, Bitmap).GetPixel(x, y).ToArgb()
+        Return DirectCast(MainForm.Graph.Image, Bitmap).GetPixel(x, y).ToArgb()
     End Function
 
     <Fact>
@@ -9,15 +9,15 @@ Public Class ApplyTests
         OnUi(Sub()
                  DrawTestGraph()
                  Dim modified = GetType(frmMain).GetField("modified", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                 modified.SetValue(m, False)
+                 modified.SetValue(MainForm, False)
                  SelectNode("Chart Area\Background Color")
-                 m.lblColorCurrent.BackColor = Color.Red
-                 m.btnApplyColor.Enabled = True
-                 m.btnApplyColor.PerformClick()
-                 Assert.Equal(Color.Red.ToArgb(), Pixel(m.chartArea.X + 4, m.chartArea.Y + 4))
+                 MainForm.lblColorCurrent.BackColor = Color.Red
+                 MainForm.btnApplyColor.Enabled = True
+                 MainForm.btnApplyColor.PerformClick()
+                 Assert.Equal(Color.Red.ToArgb(), Pixel(MainForm.chartArea.X + 4, MainForm.chartArea.Y + 4))
                  Assert.Equal(Color.White.ToArgb(), Pixel(2, 2))
-                 Assert.True(CBool(modified.GetValue(m)))
-                 Assert.False(m.btnApplyColor.Enabled)
+                 Assert.True(CBool(modified.GetValue(MainForm)))
+                 Assert.False(MainForm.btnApplyColor.Enabled)
              End Sub)
     End Sub
 
@@ -25,20 +25,20 @@ Public Class ApplyTests
     Public Sub ApplyScaleRedrawsWithTheNewScaleOfThatAxis()
         OnUi(Sub()
                  DrawTestGraph()
-                 Dim before = m.Graph.Image
+                 Dim before = MainForm.Graph.Image
                  SelectNode("Y-Axis\Scale")
-                 m.txtScaleMax.Text = "20"
-                 m.txtScaleIncrement.Text = "5"
-                 m.txtScaleNumberOfDecimals.Text = "1"
-                 m.btnApplyScale.PerformClick()
-                 Assert.Equal({20.0, 0.0, 5.0}, {m.yAxis.ScaleMax, m.yAxis.ScaleMin, m.yAxis.ScaleIncrement})
-                 Assert.Equal(1, m.yAxis.ScaleNumberOfDecimals)
-                 Assert.Equal(10.0, m.xAxis.ScaleMax)
-                 Assert.NotSame(before, m.Graph.Image)
+                 MainForm.txtScaleMax.Text = "20"
+                 MainForm.txtScaleIncrement.Text = "5"
+                 MainForm.txtScaleNumberOfDecimals.Text = "1"
+                 MainForm.btnApplyScale.PerformClick()
+                 Assert.Equal({20.0, 0.0, 5.0}, {MainForm.yAxis.ScaleMax, MainForm.yAxis.ScaleMin, MainForm.yAxis.ScaleIncrement})
+                 Assert.Equal(1, MainForm.yAxis.ScaleNumberOfDecimals)
+                 Assert.Equal(10.0, MainForm.xAxis.ScaleMax)
+                 Assert.NotSame(before, MainForm.Graph.Image)
                  ' The second line (green, y 1 to 4) lies below a scale from 5: it is left out.
-                 m.txtScaleMin.Text = "5"
-                 m.btnApplyScale.PerformClick()
-                 Dim chart = Enumerable.Range(m.chartArea.X, CInt(m.chartArea.Size.Width)).SelectMany(Function(x) Enumerable.Range(m.chartArea.Y, CInt(m.chartArea.Size.Height)).Select(Function(y) Color.FromArgb(Pixel(x, y))))
+                 MainForm.txtScaleMin.Text = "5"
+                 MainForm.btnApplyScale.PerformClick()
+                 Dim chart = Enumerable.Range(MainForm.chartArea.X, CInt(MainForm.chartArea.Size.Width)).SelectMany(Function(x) Enumerable.Range(MainForm.chartArea.Y, CInt(MainForm.chartArea.Size.Height)).Select(Function(y) Color.FromArgb(Pixel(x, y))))
                  Assert.DoesNotContain(chart, Function(c) c.G > c.R + 60)
              End Sub)
     End Sub
@@ -48,12 +48,12 @@ Public Class ApplyTests
         OnUi(Sub()
                  DrawTestGraph()
                  SelectNode("Interaction Graph\Size")
-                 m.txtWidth.Text = "300"
-                 m.txtHeight.Text = "200"
-                 m.btnApplySize.PerformClick()
-                 Assert.Equal(New Size(300, 200), m.Graph.Image.Size)
-                 Assert.Equal(CInt((m.PanelGraph.Width - 300) / 2), m.Graph.Left)
-                 Assert.Equal(CInt((m.PanelGraph.Height - 200) / 2), m.Graph.Top)
+                 MainForm.txtWidth.Text = "300"
+                 MainForm.txtHeight.Text = "200"
+                 MainForm.btnApplySize.PerformClick()
+                 Assert.Equal(New Size(300, 200), MainForm.Graph.Image.Size)
+                 Assert.Equal(CInt((MainForm.PanelGraph.Width - 300) / 2), MainForm.Graph.Left)
+                 Assert.Equal(CInt((MainForm.PanelGraph.Height - 200) / 2), MainForm.Graph.Top)
              End Sub)
     End Sub
 
@@ -62,11 +62,11 @@ Public Class ApplyTests
         OnUi(Sub()
                  DrawTestGraph()
                  SelectNode("Interaction Lines\Style")
-                 m.cboILStyle.SelectedIndex = 1
-                 m.cboILWidth.SelectedIndex = 5
-                 m.btnApplyILStyle.PerformClick()
-                 Assert.Equal({3.0!, 6.0!}, {m.lines.LineWidth(0), m.lines.LineWidth(1)})
-                 Assert.Equal(1, m.lines.LineStyle(1))
+                 MainForm.cboILStyle.SelectedIndex = 1
+                 MainForm.cboILWidth.SelectedIndex = 5
+                 MainForm.btnApplyILStyle.PerformClick()
+                 Assert.Equal({3.0!, 6.0!}, {MainForm.lines.LineWidth(0), MainForm.lines.LineWidth(1)})
+                 Assert.Equal(1, MainForm.lines.LineStyle(1))
              End Sub)
     End Sub
 
@@ -75,11 +75,11 @@ Public Class ApplyTests
         OnUi(Sub()
                  DrawTestGraph()
                  SelectNode("Interaction Graph\Background Color")
-                 m.lblColorCurrent.BackColor = Color.Red
-                 m.btnColorCancel.PerformClick()
-                 Assert.Equal(Color.White, m.iGraph.BackColor)
+                 MainForm.lblColorCurrent.BackColor = Color.Red
+                 MainForm.btnColorCancel.PerformClick()
+                 Assert.Equal(Color.White, MainForm.iGraph.BackColor)
                  Assert.Equal(Color.White.ToArgb(), Pixel(2, 2))
-                 Assert.Equal("Interaction Graph", m.Tree.SelectedNode.FullPath)
+                 Assert.Equal("Interaction Graph", MainForm.Tree.SelectedNode.FullPath)
              End Sub)
     End Sub
 

@@ -1,4 +1,4 @@
-' The program's forms are shared by every test (modMain.m above all), so the tests run one at a
+' The program's forms are shared by every test (modMain.MainForm above all), so the tests run one at a
 ' time, all on one thread that owns those forms.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -99,39 +99,39 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
-    ''' A graph on modMain.m set up the way the wizard ends: two lines below y = 6 on x and y scales
+    ''' A graph on modMain.MainForm set up the way the wizard ends: two lines below y = 6 on x and y scales
     ''' of 0 to 10 by 2, so the chart area's top left corner stays empty.
     ''' </summary>
     Public Sub DrawTestGraph()
-        If Not m.Visible Then Dialogs(Sub() m.Show())
-        m.lines.SetLineArraySize(2)
-        m.legend.SetItemTextArraySize(2)
-        m.legend.TitleText = "z"
-        m.legend(0) = "Low"
-        m.legend(1) = "High"
-        m.lines.Slope(0) = 0.5
-        m.lines.Intercept(0) = 1
-        m.lines.Slope(1) = -0.3
-        m.lines.Intercept(1) = 4
+        If Not MainForm.Visible Then Dialogs(Sub() MainForm.Show())
+        MainForm.lines.SetLineArraySize(2)
+        MainForm.legend.SetItemTextArraySize(2)
+        MainForm.legend.TitleText = "z"
+        MainForm.legend(0) = "Low"
+        MainForm.legend(1) = "High"
+        MainForm.lines.Slope(0) = 0.5
+        MainForm.lines.Intercept(0) = 1
+        MainForm.lines.Slope(1) = -0.3
+        MainForm.lines.Intercept(1) = 4
         For i As Integer = 0 To 1
-            m.lines.XMin(i) = 0
-            m.lines.XMax(i) = 10
-            m.lines.YMin(i) = 1
-            m.lines.YMax(i) = 6
+            MainForm.lines.XMin(i) = 0
+            MainForm.lines.XMax(i) = 10
+            MainForm.lines.YMin(i) = 1
+            MainForm.lines.YMax(i) = 6
         Next
-        m.xAxis.Text = "x"
-        m.yAxis.Text = "y"
-        For Each a As Axis In {m.xAxis, m.yAxis}
+        MainForm.xAxis.Text = "x"
+        MainForm.yAxis.Text = "y"
+        For Each a As Axis In {MainForm.xAxis, MainForm.yAxis}
             a.ScaleMin = 0
             a.ScaleMax = 10
             a.ScaleIncrement = 2
             a.ScaleNumberOfDecimals = 0
         Next
-        m.DefaultGraphSetup()
+        MainForm.DefaultGraphSetup()
     End Sub
 
     Public Sub SelectNode(ByVal path As String)
-        m.Tree.SelectedNode = m.Tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.FullPath = path)
+        MainForm.Tree.SelectedNode = MainForm.Tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.FullPath = path)
     End Sub
 
 End Module

@@ -40,7 +40,7 @@ Public Class WizardTests
     ' The numbers of the report's lines that start with the label, in its section: for a row of
     ' MODEL COEFFICIENTS, B, Std Error, t, Significance and then the lower and upper 95% bounds.
     Private Shared Function Numbers(ByVal label As String, Optional ByVal section As String = "MODEL COEFFICIENTS") As Double()
-        Dim text As String = m.statisticalOutput.Text
+        Dim text As String = MainForm.statisticalOutput.Text
         text = text.Substring(text.IndexOf(section))
         text = text.Substring(0, text.IndexOf("END " & section))
         Return text.Split(ControlChars.Lf).Where(Function(l) l.Trim().StartsWith(label & ": ")).SelectMany(Function(l) l.Substring(l.IndexOf(": ") + 2).Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(n) Double.Parse(n))).ToArray()
@@ -96,14 +96,14 @@ Public Class WizardTests
                  Near(b(3), Coefficient("Interaction term"))
                  Near(b(4), Coefficient("c"))
                  Dim sd = Math.Sqrt(rows.Sum(Function(r) (r(2) - mz) ^ 2) / (rows.Count - 1))
-                 Assert.Equal(3, m.lines.LineCount)
+                 Assert.Equal(3, MainForm.lines.LineCount)
                  For i As Integer = 0 To 2
-                     Near(b(1) + b(3) * (i - 1) * sd, m.lines.Slope(i))
+                     Near(b(1) + b(3) * (i - 1) * sd, MainForm.lines.Slope(i))
                  Next
-                 Assert.Equal({"Mean - 1 SD", "Mean", "Mean + 1 SD"}, {m.legend(0), m.legend(1), m.legend(2)})
-                 Assert.Equal({"x", "y", "z"}, {m.xAxis.Text, m.yAxis.Text, m.legend.TitleText})
-                 Assert.True(m.xAxis.ScaleMin <= rows.Min(Function(r) r(1)) - mx AndAlso m.xAxis.ScaleMax >= rows.Max(Function(r) r(1)) - mx)
-                 Assert.Contains("Simple Slope: REGISTRATION REQUIRED!", m.statisticalOutput.Text)
+                 Assert.Equal({"Mean - 1 SD", "Mean", "Mean + 1 SD"}, {MainForm.legend(0), MainForm.legend(1), MainForm.legend(2)})
+                 Assert.Equal({"x", "y", "z"}, {MainForm.xAxis.Text, MainForm.yAxis.Text, MainForm.legend.TitleText})
+                 Assert.True(MainForm.xAxis.ScaleMin <= rows.Min(Function(r) r(1)) - mx AndAlso MainForm.xAxis.ScaleMax >= rows.Max(Function(r) r(1)) - mx)
+                 Assert.Contains("Simple Slope: REGISTRATION REQUIRED!", MainForm.statisticalOutput.Text)
                  ' 22 cases and 5 coefficients leave 17 residual df: significance and bounds use
                  ' t(17), 2.109816 at 95%, and the power analysis F(.95; 4, 17) = 2.964708.
                  Dim it = Numbers("Interaction term")
@@ -138,10 +138,10 @@ Public Class WizardTests
                  Near(b(1), Coefficient("x"))
                  Near(b(2), Coefficient("Dummy variable 1"))
                  Near(b(3), Coefficient("Interaction term 1"))
-                 Assert.Equal(2, m.lines.LineCount)
-                 Near(b(1), m.lines.Slope(0))
-                 Near(b(1) + b(3), m.lines.Slope(1))
-                 Assert.Equal({"1", "2"}, {m.legend(0), m.legend(1)})
+                 Assert.Equal(2, MainForm.lines.LineCount)
+                 Near(b(1), MainForm.lines.Slope(0))
+                 Near(b(1) + b(3), MainForm.lines.Slope(1))
+                 Assert.Equal({"1", "2"}, {MainForm.legend(0), MainForm.legend(1)})
                  w.Dispose()
              End Sub)
     End Sub
@@ -175,11 +175,11 @@ Public Class WizardTests
                  Near(b(3), Coefficient("Dummy variable 2"))
                  Near(b(4), Coefficient("Interaction term 1"))
                  Near(b(5), Coefficient("Interaction term 2"))
-                 Assert.Equal(3, m.lines.LineCount)
-                 Near(b(1) + b(4), m.lines.Slope(0))
-                 Near(b(1), m.lines.Slope(1))
-                 Near(b(1) + b(5), m.lines.Slope(2))
-                 Assert.Equal({"1", "3", "4"}, {m.legend(0), m.legend(1), m.legend(2)})
+                 Assert.Equal(3, MainForm.lines.LineCount)
+                 Near(b(1) + b(4), MainForm.lines.Slope(0))
+                 Near(b(1), MainForm.lines.Slope(1))
+                 Near(b(1) + b(5), MainForm.lines.Slope(2))
+                 Assert.Equal({"1", "3", "4"}, {MainForm.legend(0), MainForm.legend(1), MainForm.legend(2)})
                  w.Dispose()
              End Sub)
     End Sub
@@ -188,9 +188,9 @@ Public Class WizardTests
     Public Sub FileNewRefusesATextVariableAndCancelLeavesTheStartState()
         OnUi(Sub()
                  DrawTestGraph()
-                 GetType(frmMain).GetField("modified", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(m, False)
+                 GetType(frmMain).GetField("modified", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(MainForm, False)
                  Dim refused As List(Of String) = Nothing
-                 Dim shown = Dialogs(Sub() m.MenuFileNew.PerformClick(),
+                 Dim shown = Dialogs(Sub() MainForm.MenuFileNew.PerformClick(),
                                      Sub(f)
                                          Dim w = DirectCast(f, frmNewGraphWizard)
                                          SetFilename(w, DataFile("names.dat"))
@@ -204,9 +204,9 @@ Public Class WizardTests
                  Assert.StartsWith("Interaction: ", shown(0))
                  Assert.Single(refused)
                  Assert.Contains("'label' does not appear to be a numeric variable.", refused(0))
-                 Assert.True(m.Enabled)
-                 Assert.True(m.MenuFileNew.Enabled And m.MenuFileOpen.Enabled)
-                 Assert.False(m.MenuFileSave.Enabled)
+                 Assert.True(MainForm.Enabled)
+                 Assert.True(MainForm.MenuFileNew.Enabled And MainForm.MenuFileOpen.Enabled)
+                 Assert.False(MainForm.MenuFileSave.Enabled)
              End Sub)
     End Sub
 
