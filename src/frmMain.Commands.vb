@@ -111,7 +111,7 @@ Partial Public Class frmMain
             HotkeyID1 = GlobalAddAtom(s)
             s = "IGHK2"
             HotkeyID2 = GlobalAddAtom(s)
-            RegisterHotKey(Me.Handle, HotkeyID1, 1, &H2C)
+            RegisterHotKey(Me.Handle, HotkeyID1, MOD_ALT, &H2C)
             RegisterHotKey(Me.Handle, HotkeyID2, 0, &H2C)
             Me.Text = Me.Text + " unregistered"
             Me.MenuHelpRegisterNow.Visible = True
@@ -140,7 +140,7 @@ Partial Public Class frmMain
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim iReturn As Integer
         If modified = True Then
-            iReturn = MsgBox("The current analysis has been modified. Would you like to save these changes before exiting?", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Exit")
+            iReturn = MsgBox("The current analysis has been modified. Would you like to save these changes before exiting?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Exit")
             If iReturn = MsgBoxResult.Yes Then
                 e.Cancel = True
                 FileSave()
@@ -161,7 +161,7 @@ Partial Public Class frmMain
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' --- check if user has pressed one of the registered hot keys ---
-        If m.Msg <> &H312 Then
+        If m.Msg <> WM_HOTKEY Then
             MyBase.WndProc(m)
         End If
     End Sub
@@ -427,7 +427,7 @@ Partial Public Class frmMain
         Dim f As New frmNewGraphWizard
         Dim iReturn As Integer
         If modified = True Then
-            iReturn = MsgBox("The current analysis has been modified. Would you like to save these changes before beginning a new analysis?", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "New Analysis")
+            iReturn = MsgBox("The current analysis has been modified. Would you like to save these changes before beginning a new analysis?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "New Analysis")
             If iReturn = MsgBoxResult.Yes Then
                 f.Dispose()
                 FileSave()

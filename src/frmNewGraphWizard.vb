@@ -419,9 +419,9 @@ Public Class frmNewGraphWizard
             ReDim VarTemp(Width.Count - 1)
             For i = 0 To Width.Count - 1
                 If Width(i) = 0 Then
-                    VarTemp(i) = New Variable(UniqueVariableName(Names(i)), 0, Cases.Count, 0)
+                    VarTemp(i) = New Variable(UniqueVariableName(Names(i)), Variable.Types.Numeric, Cases.Count, 0)
                 Else
-                    VarTemp(i) = New Variable(UniqueVariableName(Names(i)), 1, 0, Cases.Count)
+                    VarTemp(i) = New Variable(UniqueVariableName(Names(i)), Variable.Types.Text, 0, Cases.Count)
                 End If
                 For d = 0 To Cases.Count - 1
                     If Width(i) > 0 Then
@@ -546,12 +546,12 @@ Public Class frmNewGraphWizard
             If Header IsNot Nothing AndAlso i < Header.Length Then Name = Header(i).Trim
             If Name = "" Then Name = "VAR" & (i + 1)
             If Numeric Then
-                VarTemp(i) = New Variable(UniqueVariableName(Name), 0, Rows.Count, 0)
+                VarTemp(i) = New Variable(UniqueVariableName(Name), Variable.Types.Numeric, Rows.Count, 0)
                 For d = 0 To Rows.Count - 1
                     VarTemp(i)(d) = Values(d)
                 Next
             Else
-                VarTemp(i) = New Variable(UniqueVariableName(Name), 1, 0, Rows.Count)
+                VarTemp(i) = New Variable(UniqueVariableName(Name), Variable.Types.Text, 0, Rows.Count)
                 For d = 0 To Rows.Count - 1
                     VarTemp(i).CaseString(d) = Fields(d)
                 Next
@@ -702,7 +702,7 @@ Public Class frmNewGraphWizard
         Me.Invalidate()
         System.Windows.Forms.Application.DoEvents()
         For i = 0 To VarTemp.Length - 1
-            If VarTemp(i).Type = 0 Then
+            If VarTemp(i).Type = Variable.Types.Numeric Then
                 For d = 0 To Variable.NumberOfCases - 1
                     If VarTemp(i)(d) = MissingNumber Then VarTemp(i)(d) = VALUE_MISSING
                 Next
@@ -725,9 +725,9 @@ Public Class frmNewGraphWizard
         ' reinserts Tag at the top of the list, so the full name is not lost.
         If lblDependent.Text = "" Then 'add selected variable
             If lstAvailableVariables.SelectedIndex > -1 Then 'var selected
-                ' Only Type 0 is accepted. Any other type gets the not-numeric message and stays
+                ' Only Types.Numeric is accepted. Any other type gets the not-numeric message and stays
                 ' in the list.
-                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = 0 Then
+                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = Variable.Types.Numeric Then
                     lblDependent.Text = CStr(lstAvailableVariables.SelectedItem)
                     lblDependent.Tag = lblDependent.Text
                     Do While g.MeasureString(lblDependent.Text, lblDependent.Font).Width > 116.0F
@@ -765,7 +765,7 @@ Public Class frmNewGraphWizard
         Dim g As Graphics = lblIndependent.CreateGraphics
         If lblIndependent.Text = "" Then 'add selected variable
             If lstAvailableVariables.SelectedIndex > -1 Then 'var selected
-                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = 0 Then
+                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = Variable.Types.Numeric Then
                     lblIndependent.Text = CStr(lstAvailableVariables.SelectedItem)
                     lblIndependent.Tag = lblIndependent.Text
                     Do While g.MeasureString(lblIndependent.Text, lblIndependent.Font).Width > 116.0F
@@ -793,7 +793,7 @@ Public Class frmNewGraphWizard
         Dim g As Graphics = lblModerator.CreateGraphics
         If lblModerator.Text = "" Then 'add selected variable
             If lstAvailableVariables.SelectedIndex > -1 Then 'var selected
-                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = 0 Then
+                If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = Variable.Types.Numeric Then
                     lblModerator.Text = CStr(lstAvailableVariables.SelectedItem)
                     lblModerator.Tag = lblModerator.Text
                     Do While g.MeasureString(lblModerator.Text, lblModerator.Font).Width > 116.0F
@@ -822,7 +822,7 @@ Public Class frmNewGraphWizard
         ' two SelectedIndexChanged handlers keep only one list selected and set the arrow
         ' direction.
         If lstAvailableVariables.SelectedIndex > -1 Then
-            If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = 0 Then
+            If VarTemp(Variable.GetVariableIndexFromName(lstAvailableVariables.SelectedItem)).Type = Variable.Types.Numeric Then
                 lstCovariates.Items.Add(lstAvailableVariables.SelectedItem)
                 lstAvailableVariables.Items.RemoveAt(lstAvailableVariables.SelectedIndex)
             Else
@@ -892,7 +892,7 @@ Public Class frmNewGraphWizard
         Next
         ReDim Var(VarIndex.Length - 1)
         For k = 0 To VarIndex.Length - 1
-            Var(k) = New Variable(VarTemp(VarIndex(k)).Name, 0, Count, 0)
+            Var(k) = New Variable(VarTemp(VarIndex(k)).Name, Variable.Types.Numeric, Count, 0)
         Next
         c = 0
         For d = 0 To Variable.NumberOfCases - 1
@@ -1110,7 +1110,7 @@ Public Class frmNewGraphWizard
             ReDim Preserve Var(Var.Length)
             ReDim InteractionIndex(0)
             InteractionIndex(0) = Var.Length - 1
-            Var(InteractionIndex(0)) = New Variable("Interaction term", 0, Variable.NumberOfCases, 0)
+            Var(InteractionIndex(0)) = New Variable("Interaction term", Variable.Types.Numeric, Variable.NumberOfCases, 0)
             For d = 0 To Variable.NumberOfCases - 1
                 Var(InteractionIndex(0))(d) = Var(IndependentIndex)(d) * Moderator(d)
             Next
@@ -1127,8 +1127,8 @@ Public Class frmNewGraphWizard
                 If Levels(i) <> Moderator.ComparisonCategory Then
                     DummyIndex(j) = c + j
                     InteractionIndex(j) = c + DummyIndex.Length + j
-                    Var(DummyIndex(j)) = New Variable("Dummy variable " & j + 1, 0, Variable.NumberOfCases, 0)
-                    Var(InteractionIndex(j)) = New Variable("Interaction term " & j + 1, 0, Variable.NumberOfCases, 0)
+                    Var(DummyIndex(j)) = New Variable("Dummy variable " & j + 1, Variable.Types.Numeric, Variable.NumberOfCases, 0)
+                    Var(InteractionIndex(j)) = New Variable("Interaction term " & j + 1, Variable.Types.Numeric, Variable.NumberOfCases, 0)
                     For d = 0 To Variable.NumberOfCases - 1
                         If Moderator(d) = Levels(i) Then Var(DummyIndex(j))(d) = 1.0
                         Var(InteractionIndex(j))(d) = Var(IndependentIndex)(d) * Var(DummyIndex(j))(d)

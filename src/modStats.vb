@@ -124,7 +124,7 @@ Module modStats
         StatsOutput += "R Square Contribution of the Interaction Term(s): " & FormatNumber(RSquare - RSquareWithoutInteraction, 12, TriState.True, TriState.False, TriState.False).Substring(0, 11) & vbCrLf & vbCrLf
         StatsOutput += "                              RESEARCH MODEL: Y = B1X1" & vbCrLf
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
 
             StatsOutput += "                                                + B2X2" & vbCrLf
             StatsOutput += "                                                + B3X1X2" & vbCrLf
@@ -158,7 +158,7 @@ Module modStats
         StatsOutput += "                                       WHERE: Y = " & Var(DependentIndex).Name & vbCrLf
         StatsOutput += "                                             X1 = " & Var(IndependentIndex).Name & vbCrLf
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
             StatsOutput += "                                             X2 = " & Var(ModeratorIndex).Name & vbCrLf
         Else
             For i = 0 To DummyIndex.Length - 1
@@ -202,7 +202,7 @@ Module modStats
         StatsOutput += GetModelCoefficientOutputLine(0, "(Regression constant)", StandardErrors, B, CorMatBeforeComputations, ValidCaseCount) & vbCrLf
         StatsOutput += GetModelCoefficientOutputLine(IndependentIndex, Var(IndependentIndex).Name, StandardErrors, B, CorMatBeforeComputations, ValidCaseCount) & vbCrLf
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
             StatsOutput += GetModelCoefficientOutputLine(ModeratorIndex, Var(ModeratorIndex).Name, StandardErrors, B, CorMatBeforeComputations, ValidCaseCount) & vbCrLf
             StatsOutput += GetModelCoefficientOutputLine(InteractionIndex(0), "Interaction term", StandardErrors, B, CorMatBeforeComputations, ValidCaseCount) & vbCrLf
             If Not CovariateIndex Is Nothing Then
@@ -236,7 +236,7 @@ Module modStats
         StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(0, "(Regression constant)", B, StandardErrors, dfResid) & vbCrLf
         StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(IndependentIndex, Var(IndependentIndex).Name, B, StandardErrors, dfResid) & vbCrLf
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
             StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(ModeratorIndex, Var(ModeratorIndex).Name, B, StandardErrors, dfResid) & vbCrLf
             StatsOutput += GetModelCoefficientConfidenceIntervalOutputLine(InteractionIndex(0), "Interaction term", B, StandardErrors, dfResid) & vbCrLf
             If Not CovariateIndex Is Nothing Then
@@ -278,7 +278,7 @@ Module modStats
 
             StatsOutput += "                                  Moderator: " & Var(ModeratorIndex).Name & vbCrLf
 
-            If Var(ModeratorIndex).Measure = 2 Then
+            If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
 
                 StatsOutput += "                     Level of the Moderator: " & MainForm.legend(i) & vbCrLf
 
@@ -451,7 +451,7 @@ Module modStats
             colVarIndices(i) = i
         Next i
 
-        If Var(ModeratorIndex).Measure <> 2 Then
+        If Var(ModeratorIndex).Measure <> VARIABLEMEASURE_SCALE Then
             For i = 0 To DummyIndex.Length - 1
                 colVarNames(DummyIndex(i)) = "Dummy variable " & (i + 1).ToString
             Next i
@@ -512,7 +512,7 @@ Module modStats
         cIndices(1) = IndependentIndex
         cNames(1) = Var(IndependentIndex).Name
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
             ReDim Preserve cIndices(3)
             ReDim Preserve cNames(3)
             cIndices(2) = ModeratorIndex
@@ -687,7 +687,7 @@ Module modStats
                 ' Skip X2's column for nominal predictors
                 ' because its dummy variable coding will also become
                 ' the moderator
-                If j = ModeratorIndex And Var(ModeratorIndex).Measure <> 2 Then
+                If j = ModeratorIndex And Var(ModeratorIndex).Measure <> VARIABLEMEASURE_SCALE Then
                     v -= 1
                 End If
             Next j
@@ -911,7 +911,7 @@ Module modStats
         Dim icm() As Integer
         Dim i, j, k, cmVars As Integer
 
-        If Var(ModeratorIndex).Measure = 2 Then
+        If Var(ModeratorIndex).Measure = VARIABLEMEASURE_SCALE Then
             ReDim icm(Var.Length - 1)
             For i = 0 To Var.Length - 1
                 icm(i) = i
@@ -951,7 +951,7 @@ Module modStats
     End Function
 
     ''' <summary>
-    ''' Only variables with Type 0 get a Min and Max. The sentinels ±999999999999999 stay in place
+    ''' Only Types.Numeric variables get a Min and Max. The sentinels ±999999999999999 stay in place
     ''' when there are no cases.
     ''' </summary>
     Public Sub ComputeMinsAndMaxs()
@@ -967,7 +967,7 @@ Module modStats
 
         For i = 0 To Variable.NumberOfCases - 1
             For j = 0 To Var.Length - 1
-                If Var(j).Type = 0 Then
+                If Var(j).Type = Variable.Types.Numeric Then
                     If Var(j).CaseNumeric(i) < Mins(j) Then Mins(j) = Var(j).CaseNumeric(i)
                     If Var(j).CaseNumeric(i) > Maxs(j) Then Maxs(j) = Var(j).CaseNumeric(i)
                 End If
@@ -977,7 +977,7 @@ Module modStats
         Next i
 
         For i = 0 To Var.Length - 1
-            If Var(i).Type = 0 Then
+            If Var(i).Type = Variable.Types.Numeric Then
                 Var(i).Min = Mins(i)
                 Var(i).Max = Maxs(i)
             End If
@@ -1002,7 +1002,7 @@ Module modStats
         Next i
 
         For i = 0 To Var.Length - 1
-            If Var(i).Type = 0 Then
+            If Var(i).Type = Variable.Types.Numeric Then
                 Var(i).Mean = Totals(i) / Variable.NumberOfCases
                 Var(i).Sum = Totals(i)
             End If
@@ -1017,7 +1017,7 @@ Module modStats
 
         For j = 0 To Variable.NumberOfCases - 1
             For i = 0 To Var.Length - 1
-                If Var(i).Type = 0 Then
+                If Var(i).Type = Variable.Types.Numeric Then
                     ST(i) += (Var(i).CaseNumeric(j) - Var(i).Mean) ^ 2
                 End If
             Next i
@@ -1025,7 +1025,7 @@ Module modStats
         Next j
 
         For i = 0 To Var.Length - 1
-            If Var(i).Type = 0 Then
+            If Var(i).Type = Variable.Types.Numeric Then
                 ' This uses the n − 1 sample denominator. With one case the sum is 0 and 0/0 gives
                 ' NaN.
                 Var(i).StandardDeviation = (ST(i) / (Variable.NumberOfCases - 1)) ^ 0.5
@@ -1038,7 +1038,7 @@ Module modStats
 
         For i As Integer = 0 To Variable.NumberOfCases - 1
             For j As Integer = 0 To Var.Length - 1
-                If Var(j).Type = 0 Then
+                If Var(j).Type = Variable.Types.Numeric Then
                     ' A constant variable has a standard deviation of 0, so every z score becomes
                     ' NaN or ±Infinity.
                     Var(j).CaseZ(i) = (Var(j).CaseNumeric(i) - Var(j).Mean) / (Var(j).StandardDeviation)
