@@ -229,7 +229,7 @@ Partial Public Class frmMain
                 registerDialog.ShowDialog()
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to open the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Open Graph and Analysis")
+            MsgBox("An error occured while trying to open the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message, MsgBoxStyle.Exclamation, "Open Graph and Analysis")
         End Try
     End Sub
 
@@ -269,7 +269,7 @@ Partial Public Class frmMain
                 registerDialog.ShowDialog()
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to save the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Save Graph and Analysis")
+            MsgBox("An error occured while trying to save the graph canvas." + vbCrLf + vbCrLf + "Details: " + ex.Message, MsgBoxStyle.Exclamation, "Save Graph and Analysis")
         End Try
     End Sub
 
@@ -314,7 +314,7 @@ Partial Public Class frmMain
                 registerDialog.ShowDialog()
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to export the graph." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Export Graph")
+            MsgBox("An error occured while trying to export the graph." + vbCrLf + vbCrLf + "Details: " + ex.Message, MsgBoxStyle.Exclamation, "Export Graph")
         End Try
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class frmMain
                 charId = 0
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to print." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Print Statistical Output")
+            MsgBox("An error occured while trying to print." + vbCrLf + vbCrLf + "Details: " + ex.Message, MsgBoxStyle.Exclamation, "Print Statistical Output")
         End Try
     End Sub
 
@@ -377,7 +377,7 @@ Partial Public Class frmMain
                 registerDialog.ShowDialog()
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to print." + vbCrLf + vbCrLf + "Details: " + ex.Message.ToString(), MsgBoxStyle.Exclamation, "Print Statistical Output")
+            MsgBox("An error occured while trying to print." + vbCrLf + vbCrLf + "Details: " + ex.Message, MsgBoxStyle.Exclamation, "Print Statistical Output")
         End Try
     End Sub
 

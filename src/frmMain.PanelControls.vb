@@ -177,10 +177,8 @@ Partial Public Class frmMain
         If e.Index > -1 Then
             e.DrawBackground()
 
-            Dim r As Rectangle = e.Bounds
-
             ' The image is drawn into the item bounds and is stretched if the sizes differ.
-            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), r)
+            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), e.Bounds)
         End If
 
     End Sub
@@ -197,9 +195,7 @@ Partial Public Class frmMain
         If e.Index > -1 Then
             e.DrawBackground()
 
-            Dim r As Rectangle = e.Bounds
-
-            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), r)
+            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), e.Bounds)
         End If
 
     End Sub
@@ -216,9 +212,7 @@ Partial Public Class frmMain
         If e.Index > -1 Then
             e.DrawBackground()
 
-            Dim r As Rectangle = e.Bounds
-
-            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), r)
+            e.Graphics.DrawImage(Me.ImageListInteractionLines.Images.Item(e.Index), e.Bounds)
         End If
 
     End Sub
@@ -234,9 +228,7 @@ Partial Public Class frmMain
 
             e.DrawBackground()
 
-            Dim r As Rectangle = e.Bounds
-
-            e.Graphics.DrawImage(Me.ImageListFonts.Images.Item(e.Index), r)
+            e.Graphics.DrawImage(Me.ImageListFonts.Images.Item(e.Index), e.Bounds)
 
         End If
 

@@ -247,7 +247,7 @@ Public Class frmNewGraphWizard
         Vi = 0
         ' This seeds the list with case 0. The loop then starts at case 0 again, so that case
         ' simply matches and adds nothing.
-        UniqueValues(0) = CDbl(V(0)) 'store the first value
+        UniqueValues(0) = V(0) 'store the first value
 
         'make an entry in the uniquevalues array for each different case value found
         For Vi = 0 To Variable.NumberOfCases - 1
@@ -260,7 +260,7 @@ Public Class frmNewGraphWizard
             Next
             If NewUnique Then
                 ReDim Preserve UniqueValues(UniqueValues.Length) 'expand the array
-                UniqueValues(UniqueValues.Length - 1) = CDbl(V(Vi)) 'save the unique value in the array
+                UniqueValues(UniqueValues.Length - 1) = V(Vi) 'save the unique value in the array
             End If
             Application.DoEvents()
         Next
