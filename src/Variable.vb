@@ -247,10 +247,10 @@ Namespace Interaction
 
         Public Property Sum() As Double
             Get
-                Return Sum_
+                Return sum_
             End Get
             Set(ByVal value As Double)
-                Sum_ = value
+                sum_ = value
             End Set
         End Property
 

@@ -1,32 +1,32 @@
 Namespace Interaction
 Public Class frmAbout
 
-  Private g, g2, g3 As Graphics
-  Private bit, bit2 As Bitmap
+  Private outGraphics, frameGraphics, scrollGraphics As Graphics
+  Private frameBitmap, scrollBitmap As Bitmap
 
-  Private f As New Font("Tahoma", 7, FontStyle.Bold)
-  Private f2 As New Font("Tahoma", 7, FontStyle.Regular)
-  Private b As New SolidBrush(Color.FromArgb(156, 156, 156))
+  Private boldFont As New Font("Tahoma", 7, FontStyle.Bold)
+  Private regularFont As New Font("Tahoma", 7, FontStyle.Regular)
+  Private textBrush As New SolidBrush(Color.FromArgb(156, 156, 156))
 
   Private s As String
-  Private i, j As Integer
+  Private frameIndex, scrollOffset As Integer
 
   ''' <summary>
   ''' Runs on the UI thread, since the timer's SynchronizingObject is the form. Frame and text strip
-  ''' are composed in bit before one copy to picOut.
+  ''' are composed in frameBitmap before one copy to picOut.
   ''' </summary>
   Private Sub Timer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer.Elapsed
 
     On Error Resume Next
 
-    g2.DrawImage(picSource.Image, New Rectangle(0, 0, 300, 150), New Rectangle(0, i * 150, 300, 150), GraphicsUnit.Pixel)
-    g2.DrawImage(bit2, New Rectangle(0, 120, 300, 25), New Rectangle(0, j, 300, 25), GraphicsUnit.Pixel)
-    g.DrawImage(bit, New Rectangle(0, 0, 300, 150), New Rectangle(0, 0, 300, 150), GraphicsUnit.Pixel)
+    frameGraphics.DrawImage(picSource.Image, New Rectangle(0, 0, 300, 150), New Rectangle(0, frameIndex * 150, 300, 150), GraphicsUnit.Pixel)
+    frameGraphics.DrawImage(scrollBitmap, New Rectangle(0, 120, 300, 25), New Rectangle(0, scrollOffset, 300, 25), GraphicsUnit.Pixel)
+    outGraphics.DrawImage(frameBitmap, New Rectangle(0, 0, 300, 150), New Rectangle(0, 0, 300, 150), GraphicsUnit.Pixel)
 
-    ' picSource holds 1200 rows of 150-row frames, so i cycles 0 to 7.
-    i += 1 : If i = 8 Then i = 0
-    ' bit2 has 180 rows; resetting at 155 keeps the 25-row window inside it.
-    j += 1 : If j = bit2.Height - 25 Then j = 0
+    ' picSource holds 1200 rows of 150-row frames, so frameIndex cycles 0 to 7.
+    frameIndex += 1 : If frameIndex = 8 Then frameIndex = 0
+    ' scrollBitmap has 180 rows; resetting at 155 keeps the 25-row window inside it.
+    scrollOffset += 1 : If scrollOffset = scrollBitmap.Height - 25 Then scrollOffset = 0
 
   End Sub
 
@@ -34,11 +34,11 @@ Public Class frmAbout
 
     On Error Resume Next
 
-    ' SetupScrollBitmap needs g for its bitmap resolution, and ticks use g, g2 and bit2, so the
-    ' timer starts last.
-    g = picOut.CreateGraphics
-    bit = New Bitmap(300, 150, g)
-    g2 = Graphics.FromImage(bit)
+    ' SetupScrollBitmap needs outGraphics for its bitmap resolution, and ticks use outGraphics,
+    ' frameGraphics and scrollBitmap, so the timer starts last.
+    outGraphics = picOut.CreateGraphics
+    frameBitmap = New Bitmap(300, 150, outGraphics)
+    frameGraphics = Graphics.FromImage(frameBitmap)
 
     SetupScrollBitmap()
 
@@ -48,30 +48,30 @@ Public Class frmAbout
 
   Private Sub SetupScrollBitmap()
 
-    j = 0
+    scrollOffset = 0
 
-    bit2 = New Bitmap(300, 180, g)
+    scrollBitmap = New Bitmap(300, 180, outGraphics)
 
-    g3 = Graphics.FromImage(bit2)
+    scrollGraphics = Graphics.FromImage(scrollBitmap)
 
     s = "Version " & Application.ProductVersion.Substring(0, Application.ProductVersion.LastIndexOf("."))
     If Not Registered Then s += "  UNREGISTERED"
-    g3.DrawString(s, f2, b, 6, 25)
+    scrollGraphics.DrawString(s, regularFont, textBrush, 6, 25)
 
     s = "By: John Q. Sample, Ph.D."
-    g3.DrawString(s, f, b, 6, 50)
+    scrollGraphics.DrawString(s, boldFont, textBrush, 6, 50)
 
     s = "Copyright (c) 2006-2011. All Rights Reserved."
-    g3.DrawString(s, f2, b, 6, 75)
+    scrollGraphics.DrawString(s, regularFont, textBrush, 6, 75)
 
     s = "SPSS is a trademark of IBM Corporation."
-    g3.DrawString(s, f2, b, 6, 100)
+    scrollGraphics.DrawString(s, regularFont, textBrush, 6, 100)
 
     s = "Excel is a trademark of Microsoft Corporation"
-    g3.DrawString(s, f2, b, 6, 115)
+    scrollGraphics.DrawString(s, regularFont, textBrush, 6, 115)
 
     s = "11,664 lines of code in this version!"
-    g3.DrawString(s, f2, b, 6, 140)
+    scrollGraphics.DrawString(s, regularFont, textBrush, 6, 140)
 
   End Sub
 
@@ -119,9 +119,9 @@ Public Class frmAbout
     ' Ticks draw with what is released here, so they stop first.
     Timer.Enabled = False
 
-    g.Dispose() : g2.Dispose() : g3.Dispose()
-    bit.Dispose() : bit2.Dispose()
-    f.Dispose() : f2.Dispose() : b.Dispose()
+    outGraphics.Dispose() : frameGraphics.Dispose() : scrollGraphics.Dispose()
+    frameBitmap.Dispose() : scrollBitmap.Dispose()
+    boldFont.Dispose() : regularFont.Dispose() : textBrush.Dispose()
 
   End Sub
 

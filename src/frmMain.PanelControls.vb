@@ -34,48 +34,48 @@ Partial Public Class frmMain
 
         ' This Bitmap constructor takes its resolution from the form's Graphics.
         Dim img As New System.drawing.Bitmap(112, 16, CreateGraphics)
-        Dim shape As Drawing.Graphics = Drawing.Graphics.FromImage(img)
+        Dim imgGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(img)
         Dim f As New System.Drawing.Font("Arial", 8.25, FontStyle.Regular)
-        shape.DrawString("Arial", f, b, 0, 0)
+        imgGraphics.DrawString("Arial", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Courier New", 8.25, FontStyle.Regular)
-        shape.DrawString("Courier New", f, b, 0, 0)
+        imgGraphics.DrawString("Courier New", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Georgia", 8.25, FontStyle.Regular)
-        shape.DrawString("Georgia", f, b, 0, 0)
+        imgGraphics.DrawString("Georgia", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Impact", 8.25, FontStyle.Regular)
-        shape.DrawString("Impact", f, b, 0, 0)
+        imgGraphics.DrawString("Impact", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Tahoma", 8.25, FontStyle.Regular)
-        shape.DrawString("Tahoma", f, b, 0, 0)
+        imgGraphics.DrawString("Tahoma", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Times New Roman", 8.25, FontStyle.Regular)
-        shape.DrawString("Times New Roman", f, b, 0, 0)
+        imgGraphics.DrawString("Times New Roman", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
         img = New System.drawing.Bitmap(112, 16, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         f = New System.Drawing.Font("Verdana", 8.25, FontStyle.Regular)
-        shape.DrawString("Verdana", f, b, 0, 0)
+        imgGraphics.DrawString("Verdana", f, b, 0, 0)
         ImageListFonts.Images.Add(img)
 
-        shape.Dispose()
+        imgGraphics.Dispose()
         b.Dispose()
         f.Dispose()
 
@@ -92,39 +92,39 @@ Partial Public Class frmMain
 
         Dim p As New Pen(Color.Black, 3)
         Dim img As System.drawing.Bitmap
-        Dim shape As System.Drawing.Graphics
+        Dim imgGraphics As System.Drawing.Graphics
         Dim i As Integer
 
         img = New System.drawing.Bitmap(80, 10, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         p.DashStyle = Drawing2D.DashStyle.Solid
         ' The line spans the full 80-pixel width and sits near the vertical middle of the 10-pixel
         ' image.
-        shape.DrawLine(p, 0, 4, 79, 4)
+        imgGraphics.DrawLine(p, 0, 4, 79, 4)
         lblILStyle0.Image = img
 
         img = New System.drawing.Bitmap(80, 10, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         p.DashStyle = Drawing2D.DashStyle.Dash
-        shape.DrawLine(p, 0, 4, 79, 4)
+        imgGraphics.DrawLine(p, 0, 4, 79, 4)
         lblILStyle1.Image = img
 
         img = New System.drawing.Bitmap(80, 10, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         p.DashStyle = Drawing2D.DashStyle.Dot
-        shape.DrawLine(p, 0, 4, 79, 4)
+        imgGraphics.DrawLine(p, 0, 4, 79, 4)
         lblILStyle2.Image = img
 
         img = New System.drawing.Bitmap(80, 10, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         p.DashStyle = Drawing2D.DashStyle.DashDot
-        shape.DrawLine(p, 0, 4, 79, 4)
+        imgGraphics.DrawLine(p, 0, 4, 79, 4)
         lblILStyle3.Image = img
 
         img = New System.drawing.Bitmap(80, 10, CreateGraphics)
-        shape = Drawing.Graphics.FromImage(img)
+        imgGraphics = Drawing.Graphics.FromImage(img)
         p.DashStyle = Drawing2D.DashStyle.DashDotDot
-        shape.DrawLine(p, 0, 4, 79, 4)
+        imgGraphics.DrawLine(p, 0, 4, 79, 4)
         lblILStyle4.Image = img
 
         ' Stored styles 0 to 4 map to lblILStyle0 to lblILStyle4, in the order Solid, Dash, Dot,
@@ -201,7 +201,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region " cboLegendItemStyle "
+#Region " cboLegendItemText "
 
     ''' <summary>
     ''' This also draws from ImageListInteractionLines, so legend item indexes must stay within that
@@ -218,7 +218,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region " cboTitleFont "
+#Region " cboFont "
     ''' <summary>
     ''' Items are drawn from ImageListFonts, whose order is set in PopulateImageListFonts.
     ''' </summary>
@@ -277,7 +277,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region " cboTitleFont "
+#Region " cboFont "
     ''' <summary>
     ''' Each font item is sized to its 112x16 preview.
     ''' </summary>
@@ -346,7 +346,7 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region " Labels - Interaction Line Sytles "
+#Region " Labels - Interaction Line Styles "
 
     Private Sub lblILStyle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblILStyle0.Click, lblILStyle1.Click, lblILStyle2.Click, lblILStyle3.Click, lblILStyle4.Click
 

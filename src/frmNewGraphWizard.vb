@@ -917,7 +917,7 @@ Public Class frmNewGraphWizard
 
 #Region "Step 5"
 
-#Region "Step 5_0: Select Moderator Type"
+#Region "Step 5_0: Dichotomous Moderator Coding"
     'show how the two values of a dichotomous moderator are coded; the lower one, coded 0, is the comparison value
     Private Sub ShowDichotomousCoding()
         Dim Values() As Double = CType(Var(ModeratorIndex).UniqueValues.Clone, Double())
@@ -932,7 +932,7 @@ Public Class frmNewGraphWizard
     End Sub
 #End Region
 
-#Region "Step 5_1: Select Dichotomous Moderator Variable Values"
+#Region "Step 5_1: Select Categorical Moderator Values"
     'list the values of a categorical moderator so that at least two can be picked
     Private Sub ShowModeratorValues()
         Dim Values() As Double = CType(Var(ModeratorIndex).UniqueValues.Clone, Double())

@@ -1081,19 +1081,19 @@ Module modStats
     ''' </summary>
     Private Function GetPval(ByVal t As Double, ByVal df As Integer) As Double
 
-        Dim pi As Double
+        Dim halfPi As Double
         Dim sTheta0, cTheta0, mTheta0 As Double
         Dim ODD, TERMS As Double
 
-        pi = Math.PI
-        pi /= 2
+        halfPi = Math.PI
+        halfPi /= 2
 
         t = Math.Abs(t)
         mTheta0 = t / Math.Sqrt(df)
         TERMS = Math.Atan(mTheta0)
 
         If df = 1 Then
-            Return 1 - (TERMS / pi)
+            Return 1 - (TERMS / halfPi)
         End If
 
         sTheta0 = Math.Sin(TERMS)
@@ -1102,7 +1102,7 @@ Module modStats
         ODD = Math.Abs(Math.IEEERemainder(df, 2.0))
 
         If ODD = 1 Then
-            Return 1 - ((TERMS + sTheta0 * cTheta0 * StatCom(cTheta0 * cTheta0, 2, df - 3, -1)) / pi)
+            Return 1 - ((TERMS + sTheta0 * cTheta0 * StatCom(cTheta0 * cTheta0, 2, df - 3, -1)) / halfPi)
         Else
             Return 1 - (sTheta0 * StatCom(cTheta0 * cTheta0, 1, df - 3, -1))
         End If
@@ -1115,16 +1115,16 @@ Module modStats
     ''' </summary>
     Private Function GetPval(ByVal F As Double, ByVal dfReg As Double, ByVal dfResid As Double) As Double
 
-        Dim pi As Double
+        Dim halfPi As Double
         Dim z As Double
         Dim TERMS, theta0, ETERM As Double
         Dim stheta0, ctheta0 As Double
         Dim j As Double
-        pi = Math.PI
-        pi /= 2
+        halfPi = Math.PI
+        halfPi /= 2
         z = dfResid / (dfReg * F + dfResid)
         theta0 = Math.Atan(Math.Sqrt(dfReg * F / dfResid))
-        TERMS = theta0 / pi
+        TERMS = theta0 / halfPi
         stheta0 = Math.Sin(theta0)
         ctheta0 = Math.Cos(theta0)
 
@@ -1136,7 +1136,7 @@ Module modStats
             Return (1 - (StatCom(z, dfReg, dfReg + dfResid - 4, dfReg - 2) * (1.0 - z) ^ (dfReg / 2)))
         End If
 
-        If dfResid > 1 Then TERMS += (stheta0 * ctheta0 * StatCom(ctheta0 * ctheta0, 2, dfResid - 3, -1)) / pi
+        If dfResid > 1 Then TERMS += (stheta0 * ctheta0 * StatCom(ctheta0 * ctheta0, 2, dfResid - 3, -1)) / halfPi
 
         If dfReg = 1 Then
             Return (1 - TERMS)
@@ -1253,9 +1253,9 @@ Module modStats
     Private Function GetAreaUnderNormalCurve(ByVal z As Double) As Double
 
         Dim r As Double
-        Dim t, b1, b2, b3, b4, b5, Pi, shift As Double
+        Dim t, b1, b2, b3, b4, b5, SqrtTwoPi, shift As Double
 
-        Pi = 2.506628
+        SqrtTwoPi = 2.506628
         b1 = 0.3193815
         b2 = -0.3565638
         b3 = 1.7814779
@@ -1269,7 +1269,7 @@ Module modStats
 
         t = 1 / (1 + (0.2316419 * shift * z))
 
-        r = 0.5 + (shift * (0.5 - ((Math.Exp(-z * z / 2) / Pi) * (t * (b1 + (t * (b2 + (t * (b3 + (t * (b4 + (t * b5))))))))))))
+        r = 0.5 + (shift * (0.5 - ((Math.Exp(-z * z / 2) / SqrtTwoPi) * (t * (b1 + (t * (b2 + (t * (b3 + (t * (b4 + (t * b5))))))))))))
 
         Return r
 
