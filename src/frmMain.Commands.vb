@@ -102,7 +102,7 @@ Partial Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim s As String
-        Dim g() As String
+        Dim args() As String
         ' --- add the product version without its last number to main window title ---
         Me.Text = "Interaction  " + Application.ProductVersion.Substring(0, Application.ProductVersion.LastIndexOf("."))
         ' --- register hot keys if product is unregistered---
@@ -125,9 +125,9 @@ Partial Public Class frmMain
         ResizeForm()
 
         ' --- open file if one is specified when loading the program ---
-        g = Environment.GetCommandLineArgs
-        If g.Length > 1 Then
-            s = g(1)
+        args = Environment.GetCommandLineArgs
+        If args.Length > 1 Then
+            s = args(1)
             If IO.File.Exists(s) Then
                 FileOpenGraph(1, s)
             End If
